@@ -32,7 +32,6 @@ Partial Public Class Form3
     Dim JiangXiangJPNameXianShiArr(), JiangXiangJPNameArr(), JiangXiangJPNameFontArr(), JiangXiangJPNameTopArr(), JiangXiangJPNameLeftArr(), JiangXiangJPImgXianShiArr(), JiangXiangJPImgArr(), JiangXiangJPImgWidthArr(), JiangXiangJPImgHeightArr(), JiangXiangJPImgTopArr(), JiangXiangJPImgLeftArr() As Object
     Dim JiangXiangZhongJiangRenShuArr(), MeiPingXianShiArr(), LieShuArr() As Object
     '软件验证
-    Dim Ws3cName As String  'CPUID PrcessorID 主板
 #Region "效率优化--抽奖函数里用到的常数SQL查询等前期准备"
     '获取商品的级别数组
     Public Function ShowColor(ByVal SStr As String) As Object

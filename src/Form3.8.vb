@@ -9,7 +9,6 @@ Partial Public Class Form3
 
     '==================================奖项抽奖===============================================
     '表头优化修改
-    Private xhHStr As String
     '---------------------------------------
     Public Sub JXAdd()
         Dim ib, ihj As Integer

@@ -6,10 +6,6 @@ Partial Public Class Form8
     '*** 奖项设置代码
     '*** 奖项设置代码 结束
 
-    Private Declare Function mciSendStringA Lib "winmm.dll" (ByVal lpstrCommand As String, _
-ByVal lpstrReturnString As String, _
-ByVal uReturnLength As Integer, _
-ByVal hwndCallback As Integer) As Integer
 
     Public Sub MingDanIMG(ByVal JXId As String, ByVal JXCount As Integer)
         '列数

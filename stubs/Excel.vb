@@ -1,0 +1,11 @@
+' Stand-in for Microsoft Office Excel automation (Microsoft.Office.Interop.Excel and the
+' "Excel.Application" COM server), which don't exist here.
+Namespace Global.Microsoft.Office.Interop.Excel
+
+    Public Class Workbooks
+    End Class
+
+    Public Class Workbook
+    End Class
+
+End Namespace
