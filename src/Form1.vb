@@ -720,6 +720,10 @@ Public Class Form1
         End If
 
     End Sub
+    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        oPointClicked = New Point(e.X, e.Y)
+        bFormDragging = True
+    End Sub
     Private Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         bFormDragging = False
     End Sub

@@ -865,7 +865,7 @@ Partial Public Class Form2
     ''' Shrinks the longer side to Int_SmallSize. A picture already within the limit is returned
     ''' unchanged as the same object.
     ''' </summary>
-    Private Function GetMinPic(ByVal MaxPic As System.Drawing.Image) As System.Drawing.Image
+    Friend Shared Function GetMinPic(ByVal MaxPic As System.Drawing.Image) As System.Drawing.Image
         If MaxPic.Height > Int_SmallSize Or MaxPic.Width > Int_SmallSize Then
             Dim NewWidth, NewHeight As Integer
             Dim NewPic As Bitmap

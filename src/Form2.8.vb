@@ -710,6 +710,11 @@ Partial Public Class Form2
         End If
     End Sub
 
+    Private Sub Form2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+        oPointClicked = New System.Drawing.Point(e.X, e.Y)
+        bFormDragging = True
+    End Sub
+
     ''' <summary>
     ''' Releasing the button ends the drag. Later moves then leave the form in place until
     ''' bFormDragging is set again.

@@ -8,6 +8,16 @@ Partial Public Class Form2
     Private isFirstPostBack As Boolean = False
     Private T165Bool As Boolean = False
     Private SoundPlayer As New System.Media.SoundPlayer
+    Private JiangXiangArr As String()
+    Private JiangXiangListID As Integer
+    Private JXEdit As Boolean
+    Private ChouJiangHaoMaArr() As Object
+    Private Q8IntLX As Integer
+    Private MingDanUrl As String
+    Private Music4Str, Music8Str, Music17Str, Music104Str, Music108Str As String
+    Friend Shared Int_SmallSize As Integer = 2560
+    Private Shared Int_SmallSize1 As Integer = 500
+    Private Declare Function mciSendStringA Lib "winmm.dll" (ByVal lpstrCommand As String, ByVal lpstrReturnString As String, ByVal uReturnLength As Integer, ByVal hwndCallback As Integer) As Integer
 
     Public Sub New()
         InitializeComponent()

@@ -1,3 +1,4 @@
+Imports valviza.Form2
 Imports ADODB
 Partial Public Class Form6
     Inherits System.Windows.Forms.Form

@@ -70,7 +70,7 @@ Partial Public Class Form8
             ' The stored field list must end with a comma, because the last character is always
             ' dropped before splitting. For example, "q1,q2," gives {"q1","q2"}, and the default
             ' "q1," gives {"q1"}.
-            zdArr = Split(Left(zdStr, Len(zdStr) - 1), ",")
+            zdArr = Split(Microsoft.VisualBasic.Left(zdStr, Len(zdStr) - 1), ",")
             ' If the string is empty, Split returns one empty element rather than an empty array.
             JXMaxArr = Split(MaxLenJiangStr, ",")
 

@@ -3,6 +3,9 @@
 Namespace Global.Microsoft.Office.Interop.Excel
 
     Public Class Workbooks
+        Public Function Open(ByVal Filename As String, ParamArray ByVal rest As Object()) As Workbook
+            Return New Workbook
+        End Function
     End Class
 
     Public Class Workbook
