@@ -1,0 +1,65 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one UI thread with a message loop, as the program runs. Message boxes are
+''' modal: each one shown is recorded in Messages and closed with the next queued answer (OK when
+''' none is queued).
+''' </summary>
+Public Module UI
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+    Private host As Form
+    Private ReadOnly started As New ManualResetEvent(False)
+
+    Private Sub Start()
+        If host IsNot Nothing Then Return
+        Dim t As New Thread(
+            Sub()
+                host = New Form With {.ShowInTaskbar = False, .Opacity = 0, .Size = New Size(1, 1)}
+                Dim closer As New Windows.Forms.Timer With {.Interval = 50}
+                AddHandler closer.Tick, AddressOf CloseMessageBoxes
+                closer.Start()
+                AddHandler host.Load, Sub() started.Set()
+                Application.Run(host)
+            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        started.WaitOne()
+    End Sub
+
+    Private Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(CStr(field.GetValue(f)))
+                f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and rethrows what it throws.</summary>
+    Public Sub Run(ByVal action As Action)
+        Start()
+        Dim err As Exception = Nothing
+        host.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              action()
+                                          Catch ex As Exception
+                                              err = ex
+                                          End Try
+                                      End Sub))
+        If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+    End Sub
+
+    ''' <summary>Lets the message loop run (timers, events) until the condition holds or the time is up.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
+        Dim until = Date.Now.AddMilliseconds(ms)
+        While Not condition()
+            If Date.Now > until Then Return False
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+        Return True
+    End Function
+End Module
