@@ -191,7 +191,7 @@ Partial Public Class Form3
         Return GetMathingID("Win32_DiskDrive", "SerialNumber")
     End Function
 #End Region
-    Private Sub ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem.Click
         ' Exact control names are checked first. The prefix before the first underscore then picks
         ' out the award title, award and marquee controls.
         Dim ErrQq As Object() = Split(IdStr, "_")
@@ -224,7 +224,7 @@ Partial Public Class Form3
         End If
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Form1.LChouJiangQiShu.Text = ChouJiangQiShu                         '将期数赋值到主窗体中（因为抽奖窗体可能关闭主窗体未关闭）
         Form1.LWenOrImgStr.Text = WenOrImgStr
         Form1.LYiChouWanJiang.Text = CInt(0)                                '已中奖人数清零
@@ -237,14 +237,14 @@ Partial Public Class Form3
         End Try
         Panel16.Visible = False
     End Sub
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Panel16.Visible = False
     End Sub
 
-    Private Sub Panel18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Panel18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel18.Click
         Panel16.Visible = False
     End Sub
-    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Try
             Dim PjRow As Integer = 0                                                '行
             Dim PjLie As Integer = 0                                                '列
@@ -356,10 +356,10 @@ Partial Public Class Form3
 
         End Try
     End Sub
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         If CheckBox1.Checked Then EA9CZPD75 = True Else EA9CZPD75 = False
     End Sub
-    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
         ' The timer is switched off first, so both checks run only once per timer start.
         Timer3.Enabled = False
         BJDXC()

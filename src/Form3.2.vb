@@ -427,5 +427,189 @@ Partial Public Class Form3
         End Try
     End Sub
 
+    Public Sub ShowMingDan(ByVal TopInt As Integer)
+        ZongMingDanInt = 0
+        ZongHeiMingDanInt = 0
+        Dim Cmd As System.Data.OleDb.OleDbCommand
+        Dim Cn As System.Data.OleDb.OleDbConnection
+        Dim SqlRead As System.Data.OleDb.OleDbDataReader
+        Dim tempStr1 As String = ""
+        Dim tempStr2 As String = ""
+        Dim tempStr3 As String = ""
+        Cn = New System.Data.OleDb.OleDbConnection
+        Cn.ConnectionString = DB_CnStr()
+        Cn.Open()
+
+        If EA9CZPD75 = False Then
+            Cmd = New System.Data.OleDb.OleDbCommand("select top 30 * from mingdan where q5=0 or q5=1 or q5=2 order by q0 asc", Cn)
+        Else
+            Cmd = New System.Data.OleDb.OleDbCommand("select top " & TopInt & " * from mingdan where q5=0 or q5=1 order by rnd([q0])", Cn)
+        End If
+
+        SqlRead = Cmd.ExecuteReader
+        Do While SqlRead.Read
+            If SqlRead.Item("Q5").ToString = "0" Or SqlRead.Item("Q5").ToString = "1" Then
+                For i As Integer = 0 To UBound(zdArr)
+                    tempStr1 = tempStr1 & SqlRead.Item(zdArr(i)).ToString & "÷≡√"
+                Next
+                tempStr1 = tempStr1 & "≌∴∑"
+                tempStr2 = tempStr2 & SqlRead.Item("Q0").ToString & "≌∴∑"
+                tempStr3 = tempStr3 & SqlRead.Item("Q2").ToString & "≌∴∑"
+                ZongMingDanInt = ZongMingDanInt + 1
+                '删除名单：所有奖项都不抽
+                If Not InStr(SqlRead.Item("Q4").ToString, "~0~") = 0 Then
+                    ZongHeiMingDanInt = ZongHeiMingDanInt + 1
+                End If
+            End If
+        Loop
+        SqlRead.Close()
+        Cn.Close()
+        Cn = Nothing
+        If tempStr1 <> "" Then
+            tempStr1 = Microsoft.VisualBasic.Left(tempStr1, Len(tempStr1) - 3)
+            tempStr2 = Microsoft.VisualBasic.Left(tempStr2, Len(tempStr2) - 3)
+            tempStr3 = Microsoft.VisualBasic.Left(tempStr3, Len(tempStr3) - 3)
+            ChouJiangMingDanArr = Split(tempStr1, "≌∴∑")
+            ChouJiangMingDanArrId = Split(tempStr2, "≌∴∑")
+            ChouJiangMingDanIMGArr = Split(tempStr3, "≌∴∑")
+        Else
+            ChouJiangMingDanArr = Nothing
+            ChouJiangMingDanArrId = Nothing
+            ChouJiangMingDanIMGArr = Nothing
+        End If
+    End Sub
+
+    Public Sub ShowMingDanShengYuNeiDing()
+        DangQianNeiDingShengYuInt = 0
+        ZongNeiDingShengYuInt = 0
+        Dim Cmd As System.Data.OleDb.OleDbCommand
+        Dim Cn As System.Data.OleDb.OleDbConnection
+        Dim SqlRead As System.Data.OleDb.OleDbDataReader
+        Dim tempStr1 As String = ""
+        Dim tempStr2 As String = ""
+        Dim tempStr3 As String = ""
+        Dim tempStr4 As String = ""
+        Dim tempStr5 As String = ""
+        Dim tempStr6 As String = ""
+        Dim tempYiZhong As String = "^"
+        Dim tempJXId As String = ""
+        Dim tempQ3, tempQ4, tempQ5, tempQ0 As String
+        If DangQianJiangXiang >= 0 Then tempJXId = JiangXiangIdArr(DangQianJiangXiang)
+        '重新开始滚动数据，ShowMingDanShengYu 接着往后加
+        ReDim GunDongShuJuArr(0)
+        ReDim GunDongShuJuIMGArr(0)
+        Cn = New System.Data.OleDb.OleDbConnection
+        Cn.ConnectionString = DB_CnStr()
+        Cn.Open()
+
+        '允许重复中奖时，本期已经抽中过当前奖项的人（包括弃奖的）不再内定到当前奖项
+        If ChuJiangFangShi = False Then
+            Cmd = New System.Data.OleDb.OleDbCommand("select Q9 from shuju where Q11=? and Q1=?", Cn)
+            Cmd.Parameters.AddWithValue("?", If(ChouJiangQiShu, ""))
+            Cmd.Parameters.AddWithValue("?", tempJXId)
+            SqlRead = Cmd.ExecuteReader
+            Do While SqlRead.Read
+                tempYiZhong = tempYiZhong & SqlRead.Item("Q9").ToString & "^"
+            Loop
+            SqlRead.Close()
+        End If
+
+        If EA9CZPD75 = False Then
+            Cmd = New System.Data.OleDb.OleDbCommand("select top 30 * from mingdan where q5=0 or q5=1 or q5=2 order by q0 asc", Cn)
+        Else
+            If ChuJiangFangShi = True Then '全抽
+                Cmd = New System.Data.OleDb.OleDbCommand("select * from mingdan where q3<>'' and q5=0 order by rnd([q0])", Cn)
+            Else
+                Cmd = New System.Data.OleDb.OleDbCommand("select * from mingdan where q3<>'' and (q5=0 or q5=1) order by rnd([q0])", Cn)
+            End If
+        End If
+
+        SqlRead = Cmd.ExecuteReader
+        Do While SqlRead.Read
+            tempQ0 = SqlRead.Item("Q0").ToString
+            tempQ3 = SqlRead.Item("Q3").ToString
+            tempQ4 = SqlRead.Item("Q4").ToString
+            tempQ5 = SqlRead.Item("Q5").ToString
+            If tempQ3 <> "" And (tempQ5 = "0" Or (ChuJiangFangShi = False And tempQ5 = "1")) Then
+                For i As Integer = 0 To UBound(zdArr)
+                    GunDongShuJuArr(UBound(GunDongShuJuArr)) = GunDongShuJuArr(UBound(GunDongShuJuArr)) & SqlRead.Item(zdArr(i)).ToString & "÷≡√"
+                Next
+                GunDongShuJuIMGArr(UBound(GunDongShuJuIMGArr)) = SqlRead.Item("Q2").ToString
+                ReDim Preserve GunDongShuJuArr(GunDongShuJuArr.Length)
+                ReDim Preserve GunDongShuJuIMGArr(GunDongShuJuIMGArr.Length)
+
+                If Not InStr(tempQ4, "~0~") = 0 Or Not InStr(tempQ4, "~" & tempJXId & "~") = 0 Then
+                    '删除名单或者不抽当前奖项
+                ElseIf tempJXId <> "" And Not InStr(tempQ3, "~" & tempJXId & "~") = 0 And InStr(tempYiZhong, "^" & tempQ0 & "^") = 0 Then
+                    '内定当前奖项
+                    For i As Integer = 0 To UBound(zdArr)
+                        tempStr1 = tempStr1 & SqlRead.Item(zdArr(i)).ToString & "÷≡√"
+                    Next
+                    tempStr1 = tempStr1 & "≌∴∑"
+                    tempStr2 = tempStr2 & tempQ0 & "≌∴∑"
+                    tempStr3 = tempStr3 & SqlRead.Item("Q2").ToString & "≌∴∑"
+                    DangQianNeiDingShengYuInt = DangQianNeiDingShengYuInt + 1
+                ElseIf Not InStr(tempQ3, "~0~") = 0 And tempQ5 = "0" Then
+                    '内定中奖，不限奖项，只中一次
+                    For i As Integer = 0 To UBound(zdArr)
+                        tempStr4 = tempStr4 & SqlRead.Item(zdArr(i)).ToString & "÷≡√"
+                    Next
+                    tempStr4 = tempStr4 & "≌∴∑"
+                    tempStr5 = tempStr5 & tempQ0 & "≌∴∑"
+                    tempStr6 = tempStr6 & SqlRead.Item("Q2").ToString & "≌∴∑"
+                    ZongNeiDingShengYuInt = ZongNeiDingShengYuInt + 1
+                End If
+            End If
+        Loop
+        SqlRead.Close()
+        Cn.Close()
+        Cn = Nothing
+
+        If tempStr1 <> "" Then
+            tempStr1 = Microsoft.VisualBasic.Left(tempStr1, Len(tempStr1) - 3)
+            tempStr2 = Microsoft.VisualBasic.Left(tempStr2, Len(tempStr2) - 3)
+            tempStr3 = Microsoft.VisualBasic.Left(tempStr3, Len(tempStr3) - 3)
+            NeiDingDangZhongArr = Split(tempStr1, "≌∴∑")
+            NeiDingDangZhongArrId = Split(tempStr2, "≌∴∑")
+            NeiDingDangZhongImgArr = Split(tempStr3, "≌∴∑")
+            DaLuanNeiDing(NeiDingDangZhongArr, NeiDingDangZhongArrId, NeiDingDangZhongImgArr)
+        Else
+            NeiDingDangZhongArr = New String() {}
+            NeiDingDangZhongArrId = New String() {}
+            NeiDingDangZhongImgArr = New String() {}
+        End If
+        If tempStr4 <> "" Then
+            tempStr4 = Microsoft.VisualBasic.Left(tempStr4, Len(tempStr4) - 3)
+            tempStr5 = Microsoft.VisualBasic.Left(tempStr5, Len(tempStr5) - 3)
+            tempStr6 = Microsoft.VisualBasic.Left(tempStr6, Len(tempStr6) - 3)
+            NeiDingZhongArr = Split(tempStr4, "≌∴∑")
+            NeiDingZhongArrId = Split(tempStr5, "≌∴∑")
+            NeiDingZhongImgArr = Split(tempStr6, "≌∴∑")
+            DaLuanNeiDing(NeiDingZhongArr, NeiDingZhongArrId, NeiDingZhongImgArr)
+        Else
+            NeiDingZhongArr = New Object() {}
+            NeiDingZhongArrId = New Object() {}
+            NeiDingZhongImgArr = New Object() {}
+        End If
+    End Sub
+
+    '打乱内定数组，三个数组同一位置一起交换
+    Sub DaLuanNeiDing(ByVal Arr As Object(), ByVal ArrId As Object(), ByVal ArrImg As Object())
+        Randomize()
+        Dim RndIndex As Integer
+        Dim tempShuJu, tempId, tempIMG As String
+        For tempSqlInt As Integer = UBound(Arr) To 0 Step -1
+            RndIndex = CInt(Int(Rnd() * (tempSqlInt + 1)))
+            tempShuJu = Arr(tempSqlInt)
+            tempId = ArrId(tempSqlInt)
+            tempIMG = ArrImg(tempSqlInt)
+            Arr(tempSqlInt) = Arr(RndIndex)
+            ArrId(tempSqlInt) = ArrId(RndIndex)
+            ArrImg(tempSqlInt) = ArrImg(RndIndex)
+            Arr(RndIndex) = tempShuJu
+            ArrId(RndIndex) = tempId
+            ArrImg(RndIndex) = tempIMG
+        Next
+    End Sub
 
 End Class
