@@ -1,5 +1,8 @@
 Imports System.Threading
 
+' One UI thread and one database: the tests run one at a time.
+<Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly)>
+
 ''' <summary>
 ''' Runs test code on one UI thread with a message loop, as the program runs. Message boxes are
 ''' modal: each one shown is recorded in Messages and closed with the next queued answer (OK when
@@ -36,6 +39,28 @@ Public Module UI
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             End If
         Next
+    End Sub
+
+    ''' <summary>The program's default form instances (My.Forms), as its own code reaches them.</summary>
+    Friend ReadOnly Property Forms As valviza.My.MyProject.MyForms
+        Get
+            Return valviza.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A fresh start for each test: the shipped database, no open forms of the program, no
+    ''' recorded messages or queued answers.
+    ''' </summary>
+    Public Sub Reset()
+        Run(Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If f IsNot host Then f.Dispose()
+                Next
+                Messages.Clear()
+                Answers.Clear()
+                Db.Reset()
+            End Sub)
     End Sub
 
     ''' <summary>Runs the action on the UI thread and rethrows what it throws.</summary>
