@@ -268,12 +268,16 @@ Partial Public Class Form3
                 MaximizeBox = False
                 ControlBox = False
                 FormBorderStyle = FormBorderStyle.None
+                ' Mono maximises later through the window manager (not at all without one), so the
+                ' layout below would use the designed size: the form takes the screen's size first.
+                Me.Size = Screen.FromControl(Me).Bounds.Size
                 Me.WindowState = FormWindowState.Maximized
             ElseIf dr.Item("Q13") = "0" Then
                 MinimizeBox = False
                 MaximizeBox = False
                 ControlBox = False
                 FormBorderStyle = FormBorderStyle.None
+                Me.Size = Screen.FromControl(Me).Bounds.Size
                 Me.WindowState = FormWindowState.Maximized
             Else
                 MinimizeBox = True
@@ -639,6 +643,19 @@ Partial Public Class Form3
                 Me.Close()
                 Exit Sub
             End If
+            If ZongZhongJiangRenShu <= 0 Then
+                ChouJiangBaoHuBool = False
+                MsgBox("中奖奖项数据为0" + vbCrLf + vbCrLf + "请添加奖项数量重新设置，或联系我们官方技术支持。" + vbCrLf + vbCrLf + LianXi)
+                dr.Close()
+                conn.Close()
+                conn = Nothing
+                Try
+                    Form9.Close()
+                Catch ex As Exception
+                End Try
+                Me.Close()
+                Exit Sub
+            End If
             If NeiDingBol Then '如果是内定
                 ShowMingDanShengYuNeiDing()
                 ShowMingDanShengYu(MingDanShu) '剩余名单显示模块
@@ -696,19 +713,6 @@ Partial Public Class Form3
                     End If
 
                 Next '^随机化取得中奖人
-            End If
-            If ZongZhongJiangRenShu <= 0 Then
-                ChouJiangBaoHuBool = False
-                MsgBox("中奖奖项数据为0" + vbCrLf + vbCrLf + "请添加奖项数量重新设置，或联系我们官方技术支持。" + vbCrLf + vbCrLf + LianXi)
-                dr.Close()
-                conn.Close()
-                conn = Nothing
-                Try
-                    Form9.Close()
-                Catch ex As Exception
-                End Try
-                Me.Close()
-                Exit Sub
             End If
             '^验证是否中奖：所输入的中奖总数不能大于抽奖名单
             If NeiDingBol Then
