@@ -12,6 +12,7 @@ Public Module UI
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
     Private host As Form
+    Private uncaught As Exception
     Private ReadOnly started As New ManualResetEvent(False)
 
     Private Sub Start()
@@ -21,6 +22,7 @@ Public Module UI
                 host = New Form With {.ShowInTaskbar = False, .Opacity = 0, .Size = New Size(1, 1)}
                 Dim closer As New Windows.Forms.Timer With {.Interval = 50}
                 AddHandler closer.Tick, AddressOf CloseMessageBoxes
+                AddHandler Application.ThreadException, Sub(s, e) uncaught = e.Exception
                 closer.Start()
                 AddHandler host.Load, Sub() started.Set()
                 Application.Run(host)
@@ -63,16 +65,21 @@ Public Module UI
             End Sub)
     End Sub
 
-    ''' <summary>Runs the action on the UI thread and rethrows what it throws.</summary>
+    ''' <summary>
+    ''' Runs the action on the UI thread and rethrows what it throws, or what an event handler threw
+    ''' meanwhile (the message loop would otherwise swallow it).
+    ''' </summary>
     Public Sub Run(ByVal action As Action)
         Start()
         Dim err As Exception = Nothing
         host.Invoke(New MethodInvoker(Sub()
+                                          uncaught = Nothing
                                           Try
                                               action()
                                           Catch ex As Exception
                                               err = ex
                                           End Try
+                                          If err Is Nothing Then err = uncaught
                                       End Sub))
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
