@@ -1181,13 +1181,15 @@ Partial Public Class Form8
                 Timer1.Enabled = False
                 MsgBox("没有可显示的抽奖数据！")
 
-                Me.Close()
+                ' Closed once Show has returned: under Mono, Show goes on with the form after Load
+                ' and throws if Load has already closed (disposed) it.
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
             End Try
         Else
             Timer1.Enabled = False
             MsgBox("抽奖期数不存在，请重新进入。")
-            Me.Close()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End If
 
     End Sub

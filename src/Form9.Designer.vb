@@ -123,6 +123,7 @@ Partial Class Form9
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(784, 562)
+        Me.ContextMenuStrip = Me.ContextMenuStrip1
         Me.Controls.Add(Me.MRight)
         Me.Controls.Add(Me.PLogo)
         Me.Controls.Add(Me.L113)
