@@ -421,6 +421,8 @@ Partial Public Class Form2
     End Sub
 
     Private Sub B2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B2.Click
+        ' Cleared first, as the other pickers do, so Cancel does not re-import the last file.
+        OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "TextDocument(*.txt)|*.txt" '只显示 txt个文件
         OpenFileDialog1.ShowDialog()
         Dim DQLJ As String = Application.StartupPath '程序所在当前路径
