@@ -6,6 +6,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Public Property Name As String
         Public Property BorderColor As Color = SystemColors.WindowText
         Friend MustOverride Sub Draw(ByVal g As Graphics)
+        Public MustOverride Sub Scale(ByVal factor As SizeF)
     End Class
 
     Public Class LineShape
@@ -20,6 +21,13 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
                 g.DrawLine(p, X1, Y1, X2, Y2)
             End Using
         End Sub
+
+        Public Overrides Sub Scale(ByVal factor As SizeF)
+            X1 = CInt(X1 * factor.Width)
+            X2 = CInt(X2 * factor.Width)
+            Y1 = CInt(Y1 * factor.Height)
+            Y2 = CInt(Y2 * factor.Height)
+        End Sub
     End Class
 
     Public Class ShapeContainer
@@ -29,6 +37,16 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Public Sub New()
             SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             BackColor = Color.Transparent
+        End Sub
+
+        ' The shapes scale with the container's size when the form scales to its font (Mono scales a
+        ' container's location and its size in separate calls).
+        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            Dim f As New SizeF(If((specified And BoundsSpecified.Width) <> 0, factor.Width, 1), If((specified And BoundsSpecified.Height) <> 0, factor.Height, 1))
+            For Each s As Shape In Shapes
+                s.Scale(f)
+            Next
         End Sub
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
