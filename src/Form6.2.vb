@@ -228,6 +228,9 @@ Partial Public Class Form6
                 comboboxColumn.Items.Add("未抽")
                 DataGridView2.Rows(LaS).Cells(1) = comboboxColumn
             End If
+            ' Mono's Cells(i) = cell inserts the new cell before the old one instead of replacing
+            ' it; the old one, left one place further on, is removed.
+            If DataGridView2.Rows(LaS).Cells.Count > DataGridView2.ColumnCount Then DataGridView2.Rows(LaS).Cells.RemoveAt(2)
             '装载图片
             Try
                 ' q2 is appended directly to the startup path, so it must start with a separator.
@@ -246,6 +249,7 @@ Partial Public Class Form6
                 comboboxColumn00.Value = image501
                 DataGridView2.Rows(LaS).Cells(3) = comboboxColumn00
             End Try
+            If DataGridView2.Rows(LaS).Cells.Count > DataGridView2.ColumnCount Then DataGridView2.Rows(LaS).Cells.RemoveAt(4)
 
         Next
         For f = 0 To DataGridView2.ColumnCount - 1

@@ -3,6 +3,110 @@ Partial Public Class Form6
     Inherits System.Windows.Forms.Form
 
     Dim isFirstPostBack As Boolean
+    Private Sub Form6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Stays False while the saved values are put into the controls, so T163 is not written
+        ' back during the load.
+        isFirstPostBack = False
+        LianXi = "技术支持QQ：100000001 " + vbCrLf + "手机/微信：13800000001、13800000002、13800000003 " + vbCrLf + "固话：010-00000000" + vbCrLf + "网站：www.lottery-soft.example/haoyun 网店：shop.lottery-soft.example "
+        Dim conn As New OleDbConnection
+        Dim cmd As OleDbCommand
+        conn.ConnectionString = DB_CnStr()
+        conn.Open()
+        cmd = New OleDbCommand("select * from qnbase where Q0=1", conn)
+        Dim dr As OleDbDataReader
+        dr = cmd.ExecuteReader
+        If dr.Read Then
+            ' The list layout, read as Form3 reads it: Q167 columns, Q139 lengths, Q140 longest
+            ' values, Q171 titles, index-aligned.
+            If IsDBNull(dr.Item("Q167")) Then
+                zdStr = "q1,"
+            ElseIf dr.Item("Q167") = "" Then
+                zdStr = "q1,"
+            Else : zdStr = dr.Item("Q167")
+            End If
+            If IsDBNull(dr.Item("Q139")) Then
+                MaxLenJiang = "0"
+            ElseIf dr.Item("Q139") = "" Then
+                MaxLenJiang = "0"
+            Else : MaxLenJiang = dr.Item("Q139")
+            End If
+            If IsDBNull(dr.Item("Q140")) Then
+                MaxLenJiangStr = ""
+            ElseIf dr.Item("Q140") = "" Then
+                MaxLenJiangStr = ""
+            Else : MaxLenJiangStr = dr.Item("Q140")
+            End If
+            If IsDBNull(dr.Item("Q171")) Then
+                MaxLenJiangTit = ""
+            ElseIf dr.Item("Q171") = "" Then
+                MaxLenJiangTit = ""
+            Else : MaxLenJiangTit = dr.Item("Q171")
+            End If
+            ' "0" means the list carries the q0 number in front.
+            If IsDBNull(dr.Item("Q176")) Then
+                xhBool = False
+            ElseIf dr.Item("Q176") = "0" Then
+                xhBool = True
+            Else
+                xhBool = False
+            End If
+            ' Generator settings: HM1 q95 最小号码, HM2 q96 最大号码, HM3 q97 位数, HM5 q99 and HM4
+            ' q41 ("0" = ticked) 去除包含数.
+            If IsDBNull(dr.Item("Q95")) Then
+                HM1.Value = 0
+            ElseIf dr.Item("Q95") = "" Then
+                HM1.Value = 0
+            Else : HM1.Value = CInt(dr.Item("Q95"))
+            End If
+            If IsDBNull(dr.Item("Q96")) Then
+                HM2.Value = 0
+            ElseIf dr.Item("Q96") = "" Then
+                HM2.Value = 0
+            Else : HM2.Value = CInt(dr.Item("Q96"))
+            End If
+            If IsDBNull(dr.Item("Q97")) Then
+                HM3.Value = 0
+            ElseIf dr.Item("Q97") = "" Then
+                HM3.Value = 0
+            Else : HM3.Value = CInt(dr.Item("Q97"))
+            End If
+            If IsDBNull(dr.Item("Q99")) Then
+                HM5.Value = 0
+            ElseIf dr.Item("Q99") = "" Then
+                HM5.Value = 0
+            Else : HM5.Value = CInt(dr.Item("Q99"))
+            End If
+            If IsDBNull(dr.Item("Q41")) Then
+                HM4.Checked = False
+            ElseIf dr.Item("Q41") = "0" Then
+                HM4.Checked = True
+            Else
+                HM4.Checked = False
+            End If
+            If IsDBNull(dr.Item("Q163")) Then
+                T163.Value = 0
+            ElseIf dr.Item("Q163") = "" Then
+                T163.Value = 0
+            Else : T163.Value = CInt(dr.Item("Q163"))
+            End If
+        End If
+        dr.Close()
+        conn.Close()
+        conn = Nothing
+        ' The imports start from these copies of the saved layout.
+        LSzdStr = zdStr
+        LSzdArr = Split(Microsoft.VisualBasic.Left(zdStr, Len(zdStr) - 1), ",")
+        LSMaxLenJiangStrArr = Split(MaxLenJiangStr, ",")
+        LSMaxLenJiangArr = Split(MaxLenJiang, ",")
+        LSMaxLenJiangTitArr = Split(MaxLenJiangTit, ",")
+        T165Sub(zdStr)
+        Call BanTu()
+        isFirstPostBack = True
+    End Sub
+    '确定
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ' Tab 3 switches to picture mode: it sets T119b, shows grid columns 2 and 3 and relabels
         ' column 4. Every other tab uses name mode via T119a. The grid is only changed when

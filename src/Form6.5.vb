@@ -48,7 +48,7 @@ Partial Public Class Form6
                 Dim strTemp As String
                 Dim Tmp() As Object
                 strTemp = Tfuzhi.Text
-                Tmp = Split(strTemp, vbCrLf)
+                Tmp = Split(Replace(strTemp, vbCrLf, vbLf), vbLf)
 
                 ' Sized to every pasted line, then shrunk by one per blank line, so the final
                 ' length is the imported count. For example, 5 lines with 2 blank leave 3 entries.

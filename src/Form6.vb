@@ -276,6 +276,27 @@ Partial Public Class Form6
 
     End Sub
 
+    '导入抽奖名单：选择txt文件，与拖入文件同样导入
+    Private Sub B2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B2.Click
+        OpenFileDialog1.Filter = "文本文件(*.txt)|*.txt"
+        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        HM7.Text = OpenFileDialog1.FileName
+        Panel1.Visible = True
+        ProgressBar1.Value = 0
+        DaoRu("")
+    End Sub
+
+    '导入图片：选择图片文件夹
+    Private Sub B3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles B3.Click
+        If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        HM9.Text = FolderBrowserDialog1.SelectedPath
+        Panel1.Visible = True
+        ProgressBar1.Value = 0
+        ' ImgChuShiHua enables it again when the import is done.
+        Button1.Enabled = False
+        ImgChuShiHua()
+    End Sub
+
     Sub DaoRu(ByVal Q1Str As String)
 
         zdStr = LSzdStr
@@ -307,9 +328,8 @@ Partial Public Class Form6
                     sr = New IO.StreamReader(Q1Str, System.Text.Encoding.Default)
                 End If
                 Strn = sr.ReadToEnd '返回字符串 
-                ' Lines split on CRLF only, so a file with bare LF line ends comes in as one
-                ' entry.
-                Dim sp() As Object = Split(Strn, vbCrLf, -1, CompareMethod.Binary)
+                ' Lines end in CRLF or a bare LF.
+                Dim sp() As Object = Split(Replace(Strn, vbCrLf, vbLf), vbLf, -1, CompareMethod.Binary)
                 ' The array starts with one slot per line and loses one slot per blank line. Five
                 ' lines with two blank ones end at three slots, which is the count reported at
                 ' 355.
@@ -386,12 +406,38 @@ Partial Public Class Form6
 
             End Try
 
+            XuHao()
             BanTu()
             MsgBox("恭喜，共成功导入" & UBound(ChouJiangHaoMaArr) + 1 & "条数据")
             Panel1.Visible = False
         Else
             MsgBox("请正确选择抽奖号码文件" & vbCrLf & vbCrLf & LianXi)
         End If
+    End Sub
+
+    '生成号码：HM1到HM2，补0到HM3位，勾选HM4时去除包含HM5的号码
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        Dim HaoMa As String
+        Dim Nv As Integer = 0
+        MaxLenJiangStr = ""
+        MaxLenJiang = ""
+        Panel1.Visible = True
+        ProgressBar1.Value = 0
+        If HM2.Value >= HM1.Value Then ProgressBar1.Maximum = HM2.Value - HM1.Value + 1
+        For Nk As Integer = HM1.Value To HM2.Value
+            HaoMa = ApplicationEvent.Bu0(CStr(Nk), HM3.Value)
+            If HM4.Checked = False Or InStr(HaoMa, CStr(HM5.Value)) = 0 Then
+                InsertMingDan(HaoMa)
+                Nv += 1
+            End If
+            If ProgressBar1.Value < ProgressBar1.Maximum Then ProgressBar1.Value += 1
+            Label12.Text = "正在导入" & ProgressBar1.Value & "/" & ProgressBar1.Maximum
+            Application.DoEvents()
+        Next
+        XuHao()
+        BanTu()
+        MsgBox("恭喜，共成功导入" & Nv & "条数据")
+        Panel1.Visible = False
     End Sub
 
     '插入抽奖列表
