@@ -252,7 +252,8 @@ Public Class NameListTests
     <Fact>
     Public Sub PagesThroughMoreThanAThousandNames()
         UI.Reset()
-        Dim file = TempFile("many.txt", String.Join(vbCrLf, Enumerable.Range(1, 1050).Select(Function(i) "名" & i)))
+        Db.Exec("with recursive c(x) as (select 1 union all select x+1 from c where x<1000) insert into mingdan(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8,Q9,Q10) select '名' || x,'','','',0,'',0,'',0,'' from c")
+        Dim file = TempFile("many.txt", String.Join(vbCrLf, Enumerable.Range(1001, 50).Select(Function(i) "名" & i)))
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
