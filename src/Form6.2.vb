@@ -31,9 +31,10 @@ Partial Public Class Form6
                 ' Disabled during import so it cannot be clicked while the grid is loading.
                 Button1.Enabled = False
 
-                Ban()
-
-                WriteTxt(DataGridView1.RowCount, DataGridView1.ColumnCount)
+                ' A sheet Ban cannot read leaves the list as it was.
+                If Ban() Then
+                    WriteTxt(DataGridView1.RowCount, DataGridView1.ColumnCount)
+                End If
 
                 Button1.Enabled = True
 
@@ -266,7 +267,7 @@ Partial Public Class Form6
             TongJiSub()
         End If
     End Sub
-    Public Sub Ban()
+    Public Function Ban() As Boolean
         Dim da As OleDbDataAdapter
         Dim ds As DataSet
         Dim cn As Connection
@@ -276,7 +277,7 @@ Partial Public Class Form6
         rs = New Recordset
         Try
             ' Connection strings are tried in order until one opens. If all fail, the import stops
-            ' with a message and DataGridView1 keeps its old data.
+            ' with a message, Ban returns False and DataGridView1 keeps its old data.
             cn.ConnectionString = " Provider = Microsoft.Jet.OLEDB.4.0 ; Data Source =" & AllUrl & ";Extended Properties='Excel 12.0; HDR=Yes; IMEX=1'"
             cn.Open()
         Catch ex0 As Exception
@@ -310,7 +311,7 @@ Partial Public Class Form6
                                     Catch ex7 As Exception
                                         Panel1.Visible = False
                                         MsgBox(ex7.Message & vbCrLf & "1、请检查电子表格的工作表名必须是Sheet1" & vbCrLf & "2、请检查电子表格Excel文件后缀必须是.xls（如不是可选择Excel文件-另存-97-2003版本）" & vbCrLf & "3、请检查电子表格是否已经被其他程序打开，如果打开请关闭" & vbCrLf & vbCrLf & LianXi)
-                                        Exit Sub
+                                        Return False
                                     End Try
                                 End Try
                             End Try
@@ -326,7 +327,7 @@ Partial Public Class Form6
         Catch ex0 As Exception
             Panel1.Visible = False
             MsgBox(ex0.Message & vbCrLf & "1、请检查电子表格的工作表名必须是Sheet1" & vbCrLf & "2、请检查电子表格Excel文件后缀必须是.xls（如不是可选择Excel文件-另存-97-2003版本）" & vbCrLf & "3、请检查电子表格是否已经被其他程序打开，如果打开请关闭" & vbCrLf & vbCrLf & LianXi)
-            Exit Sub
+            Return False
         End Try
         da = New OleDbDataAdapter
         ds = New DataSet
@@ -336,7 +337,8 @@ Partial Public Class Form6
         DataGridView1.DataSource = ds.Tables(0)
         cn.Close()
         cn = Nothing
-    End Sub
+        Return True
+    End Function
     Private Function returnworkbook(ByVal filename As String, ByVal works As Excel.Workbooks) As Excel.Workbook
         Dim work As Excel.Workbook
         ' Every optional argument is left missing, so Excel's defaults apply.
