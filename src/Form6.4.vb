@@ -7,6 +7,9 @@ Partial Public Class Form6
         ' Stays False while the saved values are put into the controls, so T163 is not written
         ' back during the load.
         isFirstPostBack = False
+        ' The import and progress panels show only while an import or a list operation runs.
+        Panel1.Visible = False
+        Panel2.Visible = False
         LianXi = "技术支持QQ：100000001 " + vbCrLf + "手机/微信：13800000001、13800000002、13800000003 " + vbCrLf + "固话：010-00000000" + vbCrLf + "网站：www.lottery-soft.example/haoyun 网店：shop.lottery-soft.example "
         Dim conn As New OleDbConnection
         Dim cmd As OleDbCommand

@@ -742,7 +742,7 @@ Partial Class Form6
         Me.Panel10.Controls.Add(Me.Tfuzhi)
         Me.Panel10.Controls.Add(Me.Button7)
         Me.Panel10.Controls.Add(Me.Panel11)
-        Me.Panel10.Location = New System.Drawing.Point(7, 420)
+        Me.Panel10.Location = New System.Drawing.Point(7, 11)
         Me.Panel10.Name = "Panel10"
         Me.Panel10.Size = New System.Drawing.Size(Int_SmallSize, 400)
         Me.Panel10.TabIndex = 393

@@ -66,6 +66,7 @@ Public Class NameListTests
                    Dim f = OpenForm6()
                    Assert.Equal({5D, 20D, 3D, 4D, 7D}, {f.HM1.Value, f.HM2.Value, f.HM3.Value, f.HM5.Value, f.T163.Value})
                    Assert.True(f.HM4.Checked)
+                   Assert.False(f.Panel1.Visible Or f.Panel2.Visible)
                    Assert.Equal({"李四", "张三"}, GridNames(f))
                    Assert.Equal("财务部", f.DataGridView2.Rows(0).Cells(5).Value)
                    Assert.Equal("名单2", f.DataGridView2.Columns(5).HeaderText)
@@ -113,6 +114,7 @@ Public Class NameListTests
                    f.TabControl1.SelectedIndex = 1
                    Click(f.Button5)
                    Assert.True(f.Panel10.Visible)
+                   Assert.True(f.ClientRectangle.Contains(f.RectangleToClient(f.Button7.RectangleToScreen(f.Button7.ClientRectangle))))
                    f.Tfuzhi.Text = "甲" & vbCrLf & vbCrLf & "乙" & vbLf & "O'Neil"
                    Click(f.Button7)
                    Assert.Equal({"甲", "乙", "O'Neil"}, Names())
