@@ -70,6 +70,7 @@ Public Class NameListTests
                    Assert.Equal({"李四", "张三"}, GridNames(f))
                    Assert.Equal("财务部", f.DataGridView2.Rows(0).Cells(5).Value)
                    Assert.Equal("名单2", f.DataGridView2.Columns(5).HeaderText)
+                   ' The grid paints: each row has one cell of its column's kind.
                    Using shot As New Bitmap(f.DataGridView2.Width, f.DataGridView2.Height)
                        f.DataGridView2.DrawToBitmap(shot, New Rectangle(Point.Empty, shot.Size))
                    End Using
