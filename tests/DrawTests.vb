@@ -31,12 +31,8 @@ Public Class DrawTests
         Return Db.Rows("select q4 from shuju where q12='0' and (? is null or q2=?) order by q0", prize, prize).Select(Function(r) Replace(CStr(r(0)), "÷≡√", "")).ToList()
     End Function
 
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Private Shared Sub Key(ByVal k As Keys)
-        GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(UI.Forms.Form3, {New KeyEventArgs(k)})
+        Raise(UI.Forms.Form3, "OnKeyUp", New KeyEventArgs(k))
     End Sub
 
     ''' <summary>Form1 启动抽奖 (the label, which shows no trial message) and the draw window it opens.</summary>

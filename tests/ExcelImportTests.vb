@@ -4,8 +4,8 @@ Imports System.Reflection
 Public Class ExcelImportTests
     Private Shared Sub ImportXls(ByVal f As valviza.Form6, ByVal name As String)
         f.OpenFileDialog1.FileName = IO.Path.Combine(Db.Folder, name)
-        NameListTests.AcceptNextDialog()
-        NameListTests.Click(f.Button9)
+        AcceptNextDialog()
+        Click(f.Button9)
     End Sub
 
     <Fact>
@@ -57,8 +57,8 @@ Public Class ExcelImportTests
         UI.Run(Sub()
                    Dim f = NameListTests.OpenForm6()
                    ImportXls(f, "names2col.xls")
-                   NameListTests.Click(f.Button1)
-                   NameListTests.Click(UI.Forms.Form1.Pb)
+                   Click(f.Button1)
+                   Click(UI.Forms.Form1.Pb)
                    Dim draw = UI.Forms.Form3
                    Dim names = CType(GetType(valviza.Form3).GetField("ChouJiangMingDanArr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(draw), Object())
                    Assert.Equal({"张三÷≡√财务部÷≡√", "李四÷≡√技术部÷≡√", "王五÷≡√销售部÷≡√"}, names.Select(Function(n) CStr(n)).OrderBy(Function(n) n.Length).ThenBy(Function(n) Array.IndexOf({"张", "李", "王"}, n.Substring(0, 1))))

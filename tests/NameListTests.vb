@@ -2,38 +2,12 @@ Imports System.Reflection
 
 ''' <summary>Form6 抽奖名单管理, reached from the program's start: Form1 抽奖设置 -> Form2 -> 抽奖名单.</summary>
 Public Class NameListTests
-    Friend Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Friend Shared Function OpenForm6() As valviza.Form6
         UI.Forms.Form1.Show()
         Click(UI.Forms.Form1.Pa)
         Click(UI.Forms.Form2.Pb)
         Return UI.Forms.Form6
     End Function
-
-    ''' <summary>
-    ''' Answers the next file or folder dialog with what the dialog was given beforehand (FileName,
-    ''' SelectedPath), pressing its Open / OK button as a user would.
-    ''' </summary>
-    Friend Shared Sub AcceptNextDialog()
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(fm) fm.GetType().Name = "DialogForm")
-                               If dlg Is Nothing Then Return
-                               t.Dispose()
-                               Dim stack As New Stack(Of Control)({dlg})
-                               While stack.Count > 0
-                                   Dim c = stack.Pop()
-                                   If TypeOf c Is Button AndAlso (c.Text = "Open" OrElse c.Text = "OK") Then CType(c, Button).PerformClick() : Return
-                                   For Each ch As Control In c.Controls
-                                       stack.Push(ch)
-                                   Next
-                               End While
-                           End Sub
-        t.Start()
-    End Sub
 
     Friend Shared Function Names() As String()
         Return Db.Rows("select q1 from mingdan order by q0").Select(Function(r) CStr(r(0))).ToArray()
@@ -92,7 +66,7 @@ Public Class NameListTests
                    Dim f = OpenForm6()
                    f.TabControl1.SelectedIndex = 1
                    Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {a}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
-                   GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {drop})
+                   Raise(f, "OnDragDrop", drop)
                    Assert.Equal({"张三", "李四", "欧阳娜娜"}, Names())
                    Assert.Equal({"恭喜，共成功导入3条数据"}, UI.Messages)
                    Assert.Equal({"欧阳娜娜", "李四", "张三"}, GridNames(f))
@@ -260,7 +234,7 @@ Public Class NameListTests
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
-                   GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {drop})
+                   Raise(f, "OnDragDrop", drop)
                    Assert.True(f.PPage3.Visible)
                    Assert.Equal("数据总共1050条，每页显示100条，共11页", f.LPage.Text)
                    Assert.Equal(100, f.DataGridView2.RowCount)

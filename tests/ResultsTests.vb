@@ -21,10 +21,6 @@ Public Class ResultsTests
         Return f8
     End Function
 
-    Private Shared Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
-    End Sub
-
     <Theory>
     <InlineData("文字抽奖")>
     <InlineData("图片抽奖")>

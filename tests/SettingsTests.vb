@@ -2,14 +2,6 @@ Imports System.Reflection
 
 ''' <summary>The settings window (Form2), opened from Form1's 抽奖设置, and the password window (Form7).</summary>
 Public Class SettingsTests
-    Private Shared Sub Raise(ByVal ctl As Control, ByVal name As String, ByVal e As EventArgs)
-        GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {e})
-    End Sub
-
-    Private Shared Sub Click(ByVal ctl As Control)
-        Raise(ctl, "OnClick", EventArgs.Empty)
-    End Sub
-
     ''' <summary>Form1 shown, 抽奖设置 clicked: the settings window as the user reaches it.</summary>
     Private Shared Function OpenSettings() As valviza.Form2
         UI.Forms.Form1.Show()
@@ -38,26 +30,6 @@ Public Class SettingsTests
     Private Shared Function Field(ByVal f As Object, ByVal name As String) As Object
         Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
     End Function
-
-    ''' <summary>
-    ''' Runs act on the next file, font or colour dialog once it shows (Mono's CommonDialog form, one
-    ''' not open before); if act fails the dialog is cancelled, so a test fails instead of hanging.
-    ''' </summary>
-    Private Shared Sub OnDialog(ByVal act As Action(Of Form))
-        Dim before = Application.OpenForms.Cast(Of Form).ToList()
-        Dim t As New Windows.Forms.Timer With {.Interval = 20}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible AndAlso Not before.Contains(f))
-                               If d Is Nothing Then Return
-                               t.Dispose()
-                               Try
-                                   act(d)
-                               Catch ex As Exception
-                                   d.DialogResult = DialogResult.Cancel
-                               End Try
-                           End Sub
-        t.Start()
-    End Sub
 
     ''' <summary>The next open-file dialog picks path, as a user typing it and pressing Open.</summary>
     Private Shared Sub PickFile(ByVal path As String)

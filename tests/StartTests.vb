@@ -1,11 +1,5 @@
-Imports System.Reflection
-
 ''' <summary>The main window's start, its registration panel, the logins and the draw-state resets.</summary>
 Public Class StartTests
-    Private Shared Sub Click(ByVal ctl As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub StartShowsTrialWithNoDialogAndOffersToContinueADrawInProgress()
         UI.Reset()

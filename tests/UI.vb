@@ -84,6 +84,52 @@ Public Module UI
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
+    ''' <summary>Raises a control's event through its protected On... method, as the control itself would.</summary>
+    Public Sub Raise(ByVal ctl As Control, ByVal method As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {e})
+    End Sub
+
+    Public Sub Click(ByVal ctl As Control)
+        Raise(ctl, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Runs act on the next file, folder, font or colour dialog once it shows (Mono's DialogForm, one
+    ''' not open before); if act fails the dialog is cancelled, so a test fails instead of hanging.
+    ''' </summary>
+    Public Sub OnDialog(ByVal act As Action(Of Form))
+        Dim before = Application.OpenForms.Cast(Of Form).ToList()
+        Dim t As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible AndAlso Not before.Contains(f))
+                               If d Is Nothing Then Return
+                               t.Dispose()
+                               Try
+                                   act(d)
+                               Catch ex As Exception
+                                   d.DialogResult = DialogResult.Cancel
+                               End Try
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next file or folder dialog with what the dialog was given beforehand (FileName,
+    ''' SelectedPath), pressing its Open / OK button as a user would.
+    ''' </summary>
+    Public Sub AcceptNextDialog()
+        OnDialog(Sub(d)
+                     Dim stack As New Stack(Of Control)({d})
+                     While stack.Count > 0
+                         Dim c = stack.Pop()
+                         If TypeOf c Is Button AndAlso (c.Text = "Open" OrElse c.Text = "OK") Then CType(c, Button).PerformClick() : Return
+                         For Each ch As Control In c.Controls
+                             stack.Push(ch)
+                         Next
+                     End While
+                 End Sub)
+    End Sub
+
     ''' <summary>Lets the message loop run (timers, events) until the condition holds or the time is up.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
         Dim until = Date.Now.AddMilliseconds(ms)
