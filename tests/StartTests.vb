@@ -1,7 +1,7 @@
 ''' <summary>The main window's start, its registration panel, the logins and the draw-state resets.</summary>
 Public Class StartTests
     <Fact>
-    Public Sub StartShowsTrialWithNoDialogAndOffersToContinueADrawInProgress()
+    Public Sub StartShowsTrialWithNoDialogOffersToContinueADrawInProgressAndDrags()
         UI.Reset()
         UI.Run(Sub()
                    Dim f = UI.Forms.Form1
@@ -11,8 +11,15 @@ Public Class StartTests
                    Assert.Empty(UI.Messages)
                    f.Dispose()
                    Db.Exec("update qnbase set q91='2' where q0=1")
-                   UI.Forms.Form1.Show()
-                   Assert.Equal("继续当前抽奖", UI.Forms.Form1.Lb.Text)
+                   f = UI.Forms.Form1
+                   f.Show()
+                   Assert.Equal("继续当前抽奖", f.Lb.Text)
+                   ' The borderless window is dragged by its bare surface.
+                   Dim start = f.Location
+                   Raise(f, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+                   Raise(f, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 40, 30, 0))
+                   Raise(f, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 40, 30, 0))
+                   Assert.Equal(New Point(start.X + 30, start.Y + 20), f.Location)
                End Sub)
     End Sub
 
