@@ -18,7 +18,9 @@ Public Class NameListTests
     End Function
 
     Private Shared Function TempFile(ByVal name As String, ByVal text As String) As String
-        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "valviza-" & name)
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "valviza-names")
+        IO.Directory.CreateDirectory(dir)
+        Dim p = IO.Path.Combine(dir, name)
         IO.File.WriteAllText(p, text)
         Return p
     End Function

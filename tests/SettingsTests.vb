@@ -171,7 +171,10 @@ Public Class SettingsTests
     <Fact>
     Public Sub SettingsSavedOnChangeAreWhatTheDrawWindowApplies()
         UI.Reset()
-        Dim png = TempFile("bg.png", {})
+        ' A picture of its own folder, gone once picked: Mono's file dialog makes thumbnails of the
+        ' pictures in the folder it lists on a thread that can deadlock with its Open button.
+        Dim pngDir = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        Dim png = IO.Path.Combine(pngDir, "bg.png")
         Using bg As New Bitmap(800, 400)
             bg.Save(png, Imaging.ImageFormat.Png)
         End Using
@@ -190,6 +193,7 @@ Public Class SettingsTests
                    Assert.Equal(28.0F, f.T21.Font.Size)
                    PickFile(png)
                    f.Button1.PerformClick()
+                   IO.Directory.Delete(pngDir, True)
                    Assert.True(IO.File.Exists(copied))
                    Assert.Equal("images/bg.png", Db.Scalar("select q1 from qnbase"))
                    Click(f.T119b)

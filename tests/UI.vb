@@ -59,6 +59,10 @@ Public Module UI
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                     If f IsNot host Then f.Dispose()
                 Next
+                ' What earlier tests left is finalized now, not while the next one draws: libgdiplus
+                ' frees fonts from the finalizer thread unsafely beside the UI thread.
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
                 Messages.Clear()
                 Answers.Clear()
                 Db.Reset()
