@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Form6's Excel tab (Button9): a .xls read through the Excel and ADODB stand-ins into mingdan.</summary>
 Public Class ExcelImportTests
     Private Shared Sub ImportXls(ByVal f As valviza.Form6, ByVal name As String)
@@ -60,7 +58,7 @@ Public Class ExcelImportTests
                    Click(f.Button1)
                    Click(UI.Forms.Form1.Pb)
                    Dim draw = UI.Forms.Form3
-                   Dim names = CType(GetType(valviza.Form3).GetField("ChouJiangMingDanArr", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(draw), Object())
+                   Dim names = CType(Field(draw, "ChouJiangMingDanArr"), Object())
                    Assert.Equal({"张三÷≡√财务部÷≡√", "李四÷≡√技术部÷≡√", "王五÷≡√销售部÷≡√"}, names.Select(Function(n) CStr(n)).OrderBy(Function(n) n.Length).ThenBy(Function(n) Array.IndexOf({"张", "李", "王"}, n.Substring(0, 1))))
                End Sub)
     End Sub

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Form6 抽奖名单管理, reached from the program's start: Form1 抽奖设置 -> Form2 -> 抽奖名单.</summary>
 Public Class NameListTests
     Friend Shared Function OpenForm6() As valviza.Form6
@@ -15,14 +13,6 @@ Public Class NameListTests
 
     Private Shared Function GridNames(ByVal f As valviza.Form6) As String()
         Return f.DataGridView2.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(4).Value)).ToArray()
-    End Function
-
-    Private Shared Function TempFile(ByVal name As String, ByVal text As String) As String
-        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "valviza-names")
-        IO.Directory.CreateDirectory(dir)
-        Dim p = IO.Path.Combine(dir, name)
-        IO.File.WriteAllText(p, text)
-        Return p
     End Function
 
     Private Shared Sub AddNames(ParamArray ByVal rows As Object())
@@ -62,8 +52,8 @@ Public Class NameListTests
     <Fact>
     Public Sub ImportsATextFileDroppedOrPicked()
         UI.Reset()
-        Dim a = TempFile("a.txt", "张三" & vbCrLf & vbCrLf & "李四" & vbLf & "  " & vbCrLf & "欧阳娜娜" & vbCrLf)
-        Dim b = TempFile("b.txt", "王五")
+        Dim a = TempFile("a.txt", Text.Encoding.UTF8.GetBytes("张三" & vbCrLf & vbCrLf & "李四" & vbLf & "  " & vbCrLf & "欧阳娜娜" & vbCrLf))
+        Dim b = TempFile("b.txt", Text.Encoding.UTF8.GetBytes("王五"))
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    f.TabControl1.SelectedIndex = 1
@@ -232,7 +222,7 @@ Public Class NameListTests
     Public Sub PagesThroughMoreThanAThousandNames()
         UI.Reset()
         Db.Exec("with recursive c(x) as (select 1 union all select x+1 from c where x<1000) insert into mingdan(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8,Q9,Q10) select '名' || x,'','','',0,'',0,'',0,'' from c")
-        Dim file = TempFile("many.txt", String.Join(vbCrLf, Enumerable.Range(1001, 50).Select(Function(i) "名" & i)))
+        Dim file = TempFile("many.txt", Text.Encoding.UTF8.GetBytes(String.Join(vbCrLf, Enumerable.Range(1001, 50).Select(Function(i) "名" & i))))
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {file}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)

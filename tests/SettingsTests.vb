@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>The settings window (Form2), opened from Form1's 抽奖设置, and the password window (Form7).</summary>
 Public Class SettingsTests
     ''' <summary>Form1 shown, 抽奖设置 clicked: the settings window as the user reaches it.</summary>
@@ -27,10 +25,6 @@ Public Class SettingsTests
         Return c
     End Function
 
-    Private Shared Function Field(ByVal f As Object, ByVal name As String) As Object
-        Return f.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-    End Function
-
     ''' <summary>The next open-file dialog picks path, as a user typing it and pressing Open.</summary>
     Private Shared Sub PickFile(ByVal path As String)
         OnDialog(Sub(d)
@@ -38,14 +32,6 @@ Public Class SettingsTests
                      d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
                  End Sub)
     End Sub
-
-    Private Shared Function TempFile(ByVal name As String, ByVal bytes As Byte()) As String
-        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "valviza-settings")
-        IO.Directory.CreateDirectory(dir)
-        Dim p = IO.Path.Combine(dir, name)
-        IO.File.WriteAllBytes(p, bytes)
-        Return p
-    End Function
 
     <Fact>
     Public Sub OpensWithTheSavedSettingsAndDragsByItsSurface()

@@ -6,7 +6,9 @@ Public Class StartTests
         UI.Run(Sub()
                    Dim f = UI.Forms.Form1
                    f.Show()
+                   ' No key: the licence check keeps the trial.
                    Assert.EndsWith("-试用版", f.Label8.Text)
+                   Assert.Contains("试用版", f.Label10.Text)
                    Assert.Equal("启动抽奖", f.Lb.Text)
                    Assert.Empty(UI.Messages)
                    f.Dispose()

@@ -36,8 +36,7 @@ Public Module UI
     Private Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "MessageBoxForm" Then
-                Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Messages.Add(CStr(field.GetValue(f)))
+                Messages.Add(CStr(Field(f, "msgbox_text")))
                 f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
             End If
         Next
@@ -133,6 +132,20 @@ Public Module UI
                      End While
                  End Sub)
     End Sub
+
+    ''' <summary>A file of these bytes in the tests' own temporary folder.</summary>
+    Public Function TempFile(ByVal name As String, ByVal bytes As Byte()) As String
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "valviza-tests")
+        IO.Directory.CreateDirectory(dir)
+        Dim p = IO.Path.Combine(dir, name)
+        IO.File.WriteAllBytes(p, bytes)
+        Return p
+    End Function
+
+    ''' <summary>A private field of one of the program's forms.</summary>
+    Public Function Field(ByVal f As Object, ByVal name As String) As Object
+        Return f.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+    End Function
 
     ''' <summary>Lets the message loop run (timers, events) until the condition holds or the time is up.</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
