@@ -328,6 +328,7 @@ Partial Public Class Form2
                 ListBox1.Items.RemoveAt(idx)
                 ListBox1.Items.Insert(idx - 1, it)
                 ListBox1.SelectedIndex = idx - 1
+                JiangXiangListID = idx - 1
                 ' The key array holds numeric text. It is swapped through an Integer and written
                 ' back with CStr, so a non-numeric entry would throw here.
                 Dim m As Integer = JiangXiangArr(idx)
@@ -352,6 +353,7 @@ Partial Public Class Form2
                 ListBox1.Items.RemoveAt(idx)
                 ListBox1.Items.Insert(idx + 1, it)
                 ListBox1.SelectedIndex = idx + 1
+                JiangXiangListID = idx + 1
                 Dim m As Integer = JiangXiangArr(idx)
                 JiangXiangArr(idx) = JiangXiangArr(idx + 1)
                 JiangXiangArr(idx + 1) = CStr(m)

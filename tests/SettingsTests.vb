@@ -84,13 +84,17 @@ Public Class SettingsTests
                    Click(f.btnUp)
                    Assert.Equal({"一等奖", "二等奖"}, f.ListBox1.Items.Cast(Of String))
                    Assert.Equal({"一等奖", "二等奖"}, Db.Rows("select q1 from jiangxiang order by q8").Select(Function(r) CStr(r(0))))
+                   ' Typing a name after the move keeps the moved tier selected.
+                   f.TJ1.Text = "特等奖"
+                   Assert.Equal(0, f.ListBox1.SelectedIndex)
+                   Assert.Equal({"特等奖", "二等奖"}, f.ListBox1.Items.Cast(Of String))
 
                    f.ListBox1.SelectedIndex = 1
                    Click(f.ListBox1)
                    Assert.Equal({"二等奖", "5", "5", "5"}, {f.TJ1.Text, f.TJ18.Text, f.TJ19.Text, f.TJ20.Text})
 
                    Dim d = OpenDraw()
-                   Assert.Equal({"一等奖", "二等奖"}, d.ComboBox1.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("Q1"))))
+                   Assert.Equal({"特等奖", "二等奖"}, d.ComboBox1.Items.Cast(Of DataRowView).Select(Function(r) CStr(r("Q1"))))
                    Assert.Equal({"2", "5"}, CType(Field(d, "JiangXiangZhongJiangRenShuArr"), Object()).Take(2).Select(Function(o) CStr(o)))
                    Assert.Equal({"2", "5"}, CType(Field(d, "MeiPingXianShiArr"), Object()).Take(2).Select(Function(o) CStr(o)))
                    Assert.Equal({"1", "5"}, CType(Field(d, "LieShuArr"), Object()).Take(2).Select(Function(o) CStr(o)))
