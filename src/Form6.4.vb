@@ -289,9 +289,10 @@ Partial Public Class Form6
     '编辑修改数据
     '编辑名单层，网格数据源编辑完毕事件
     Private Sub DataGridView2_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellValueChanged
-        ' RowIndex is -1 for the header row, which has no record to save.
+        ' RowIndex is -1 for the header row, which has no record to save. The row is saved once the
+        ' grid has finished its edit: EditSJ rebuilds the grid, which it can't while committing.
         If e.RowIndex <> -1 Then
-            EditSJ(e.RowIndex)
+            Me.BeginInvoke(New Action(Of Integer)(AddressOf EditSJ), e.RowIndex)
         End If
     End Sub
     '编辑名单层，网格数据源编辑名单执行按钮

@@ -349,7 +349,8 @@ Partial Public Class Form6
                         Else
                             newStr = sp(Nk)
                         End If
-                        newStr = ApplicationEvent.ZiFu(newStr)
+                        ' Bound as a parameter below, so only tabs are taken out; quotes stay as typed.
+                        newStr = Replace(newStr, vbTab, "")
 
                         str = "insert into mingdan(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8,Q9,Q10) values(?,'','','',0,'',0,'',0,'" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "')"
 

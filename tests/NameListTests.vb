@@ -53,7 +53,7 @@ Public Class NameListTests
     Public Sub ImportsATextFileDroppedOrPicked()
         UI.Reset()
         Dim a = TempFile("a.txt", Text.Encoding.UTF8.GetBytes("张三" & vbCrLf & vbCrLf & "李四" & vbLf & "  " & vbCrLf & "欧阳娜娜" & vbCrLf))
-        Dim b = TempFile("b.txt", Text.Encoding.UTF8.GetBytes("王五"))
+        Dim b = TempFile("b.txt", Text.Encoding.UTF8.GetBytes("王五" & vbCrLf & "O'Neil"))
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    f.TabControl1.SelectedIndex = 1
@@ -66,9 +66,9 @@ Public Class NameListTests
                    f.OpenFileDialog1.FileName = b
                    AcceptNextDialog()
                    Click(f.B2)
-                   Assert.Equal("王五", Names().Last())
-                   Assert.Equal("恭喜，共成功导入1条数据", UI.Messages.Last())
-                   Assert.Equal(4, f.DataGridView2.RowCount)
+                   Assert.Equal({"王五", "O'Neil"}, Names().Skip(3))
+                   Assert.Equal("恭喜，共成功导入2条数据", UI.Messages.Last())
+                   Assert.Equal(5, f.DataGridView2.RowCount)
                    Assert.False(f.Panel1.Visible)
                End Sub)
     End Sub
@@ -206,15 +206,32 @@ Public Class NameListTests
     <Fact>
     Public Sub EditsStatusAndNameInTheGrid()
         UI.Reset()
-        AddNames("张三", 0)
+        AddNames("张三", 0, "李四", 0)
         UI.Run(Sub()
                    Dim f = OpenForm6()
-                   f.DataGridView2.Rows(0).Cells(1).Value = "作废"
-                   Assert.Equal(2L, Db.Scalar("select q5 from mingdan"))
-                   f.DataGridView2.Rows(0).Cells(4).Value = "张三丰"
-                   Assert.Equal("张三丰", Db.Scalar("select q1 from mingdan"))
+                   Dim g = f.DataGridView2
+                   ' As a user edits: the cell made current, its editor changed, the edit ended; the
+                   ' list is saved and rebuilt once the grid has finished.
+                   Dim edit = Sub(col As Integer, text As String)
+                                  g.CurrentCell = g.Rows(1).Cells(col)
+                                  g.BeginEdit(True)
+                                  If TypeOf g.EditingControl Is ComboBox Then CType(g.EditingControl, ComboBox).SelectedItem = text Else g.EditingControl.Text = text
+                                  g.EndEdit()
+                                  Dim n = UI.Messages.Count
+                                  Assert.True(WaitFor(Function() UI.Messages.Count > n))
+                              End Sub
+                   edit(1, "作废")
+                   Assert.Equal(2L, Db.Scalar("select q5 from mingdan where q1='张三'"))
+                   edit(4, "张三丰")
+                   Assert.Equal({"张三丰", "李四"}, Names())
                    Assert.Equal({"编辑成功", "编辑成功"}, UI.Messages)
                    Assert.Equal({"6", "张三丰"}, Db.Rows("select q139, q140 from qnbase").Single())
+                   Assert.Equal({"李四", "张三丰"}, GridNames(f))
+                   Assert.Equal("作废", g.Rows(1).Cells(1).Value)
+                   UI.Answers.Enqueue(DialogResult.Yes)
+                   Click(f.Button6)
+                   Assert.Equal("打乱成功", UI.Messages.Last())
+                   Assert.Equal(2, g.RowCount)
                End Sub)
     End Sub
 
