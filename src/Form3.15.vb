@@ -254,6 +254,9 @@ Partial Public Class Form3
             Dim PjLeftWenZi As Integer = 20                                         '左
             Dim sf As New StringFormat
             sf.LineAlignment = StringAlignment.Center
+            ' Not clipped to the cell: Mono's print Graphics converts the clip in other units than
+            ' the text, and a clipped winner would print as nothing.
+            sf.FormatFlags = StringFormatFlags.NoClip
             LabelJX.Font = PrintFont
             LabelJX.Text = titStr
 

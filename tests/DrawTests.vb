@@ -349,21 +349,16 @@ Public Class DrawTests
                    Dim f = Open()
                    Dim copies = 0
                    AddHandler f.PrintDocument1.BeginPrint, Sub() copies += 1
+                   ' The round prints on the default (CUPS) printer, here into a PostScript file.
+                   Dim ps = TempFile("round.ps", {})
+                   f.PrintDocument1.PrinterSettings.PrintToFile = True
+                   f.PrintDocument1.PrinterSettings.PrintFileName = ps
                    Round(f)
                    Assert.Equal(1, copies)
                    Assert.Equal(2, Winners().Count)
-                   ' Mono's PrintDocument.Print needs an installed printer (PageSettings.PaperSize),
-                   ' so the page is drawn by raising PrintPage onto an image.
-                   Using page As New Bitmap(850, 1100), g = Graphics.FromImage(page)
-                       Dim bounds As New Rectangle(0, 0, 850, 1100)
-                       GetType(Printing.PrintDocument).GetMethod("OnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PrintDocument1, {New Printing.PrintPageEventArgs(g, bounds, bounds, New Printing.PageSettings())})
-                       ' Title and status take the first two rows; the winners one row each below.
-                       Dim rowH = f.LabelJX.Height + 20
-                       For row = 2 To 3
-                           Dim y0 = 30 + row * rowH
-                           Assert.True(Enumerable.Range(y0, rowH).Any(Function(y) Enumerable.Range(0, 400).Any(Function(x) page.GetPixel(x, y).A <> 0)), "winner row " & row)
-                       Next
-                   End Using
+                   ' cairo writes kerned text as runs, (N)-12(1): joined, each winner's name stands whole.
+                   Dim page = Text.RegularExpressions.Regex.Replace(IO.File.ReadAllText(ps), "\)\s*-?[\d.]+\s*\(", "")
+                   Assert.All(Winners(), Sub(w) Assert.Contains("(" & w & ")", page))
                End Sub)
     End Sub
 End Class
