@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>The draw (Form3) as a user runs it from Form1, on the shipped database plus each test's names and prizes.</summary>
 Public Class DrawTests
     ''' <summary>Names N1..Nn, as Form6 inserts them; Nk gets mingdan.q0 = k.</summary>
