@@ -259,25 +259,25 @@ Partial Public Class Form3
     Public Sub EditFont1(ByVal Qid As String)
         Try
             Dim ZuStr() As Object = Split(IdStr, "_")
+            Dim TheFont As Font
             If ZuStr(0) = "PMD" Then
-                FontDialog1.Font = Panel2.Controls(IdStr).Font
+                TheFont = Panel2.Controls(IdStr).Font
                 ColorDialog1.Color = Panel2.Controls(IdStr).ForeColor
             Else
-                FontDialog1.Font = Controls(IdStr).Font
+                TheFont = Controls(IdStr).Font
                 ColorDialog1.Color = Controls(IdStr).ForeColor
             End If
-            ' Only the colour is chosen here, and the font passes through unchanged.
+            ' Only the colour is chosen here, and the font stays the control's own.
             ColorDialog1.ShowDialog()
 
             If ZuStr(0) = "PMD" Then
-                IsPMDText(Panel2.Controls, FontDialog1.Font, ColorDialog1.Color)
+                IsPMDText(Panel2.Controls, TheFont, ColorDialog1.Color)
                 If PaoMaDengFangXiang Then WeiZhiTopLeft("q78", "q79", "", Panel2.Height)
             Else
-                Controls(IdStr).Font = FontDialog1.Font
                 Controls(IdStr).ForeColor = ColorDialog1.Color
             End If
 
-            Dim MuanZi As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+            Dim MuanZi As String = FontFun(TheFont, ColorDialog1.Color)
             EditQNBase(Qid, MuanZi)
 
             Dim CustomColorsStr As String = ""
@@ -336,12 +336,10 @@ Partial Public Class Form3
 
     Public Sub EditJXFont1(ByVal Qid As String)
         Try
-            FontDialog1.Font = Controls(IdStr).Font
             ColorDialog1.Color = Controls(IdStr).ForeColor
             ColorDialog1.ShowDialog()
-            Dim MuanZi As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+            Dim MuanZi As String = FontFun(Controls(IdStr).Font, ColorDialog1.Color)
             EditJiangxXiang(Qid, MuanZi)
-            Controls(IdStr).Font = FontDialog1.Font
             Controls(IdStr).ForeColor = ColorDialog1.Color
 
             Dim CustomColorsStr As String = ""
@@ -455,19 +453,17 @@ Partial Public Class Form3
                         If CInt(StrSz(1)) = 0 And CInt(StrSz(2)) = 0 Then
                             Try
 
-                                FontDialog1.Font = pControl.Font
                                 ColorDialog1.Color = pControl.ForeColor
                                 ColorDialog1.ShowDialog()
-                                pControl.Font = FontDialog1.Font
                                 pControl.ForeColor = ColorDialog1.Color
-                                pTextBox = FontDialog1.Font
-                                JXTxtFont = FontDialog1.Font
+                                pTextBox = pControl.Font
+                                JXTxtFont = pControl.Font
                                 pColor = ColorDialog1.Color
                                 JXTxtColor = ColorDialog1.Color
                                 pWidth = pControl.Width
                                 pHeight = pControl.Height
 
-                                Dim TheStr As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+                                Dim TheStr As String = FontFun(pControl.Font, ColorDialog1.Color)
                                 EditJiangxXiang("Q21", TheStr)
 
                                 Dim CustomColorsStr As String = ""

@@ -341,13 +341,11 @@ Partial Public Class Form8
     ''' </summary>
     Sub EditFont1(ByVal Qid As String)
         Try
-            FontDialog1.Font = Me.Controls(IdStr).Font
             ColorDialog1.Color = Me.Controls(IdStr).ForeColor
             ColorDialog1.ShowDialog()
-            Me.Controls(IdStr).Font = FontDialog1.Font
             Me.Controls(IdStr).ForeColor = ColorDialog1.Color
             Dim StrCustomColors As String
-            Dim Str As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+            Dim Str As String = FontFun(Me.Controls(IdStr).Font, ColorDialog1.Color)
             EditQNBase(Qid, Str)
             StrCustomColors = ""
             For I = 0 To 15
@@ -494,10 +492,8 @@ Partial Public Class Form8
                 If TypeOf (objcon) Is Label AndAlso Strings.Left(objcon.Name, 2) = "JX" Then
                     If IsTrue Then
                         Try
-                            FontDialog1.Font = objcon.Font
                             ColorDialog1.Color = objcon.ForeColor
                             ColorDialog1.ShowDialog()
-                            objcon.Font = FontDialog1.Font
                             objcon.ForeColor = ColorDialog1.Color
                             RFont = objcon.Font
                             lColor = objcon.ForeColor
@@ -507,7 +503,7 @@ Partial Public Class Form8
                             ImgColor = lColor
                             ' Q103 is shared by all JX labels, so the colour chosen here applies
                             ' to all of them.
-                            Dim Str As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+                            Dim Str As String = FontFun(RFont, ColorDialog1.Color)
                             EditQNBase("Q103", Str)
                             Dim StrCustomColors As String
                             StrCustomColors = ""

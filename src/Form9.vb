@@ -816,17 +816,15 @@ Public Class Form9
     End Sub
 
     ''' <summary>
-    ''' Changes colour only. FontDialog1.Font is set just so FontFun records the current font
-    ''' alongside the new colour. The dialog's 16 custom colours are also saved to Q166.
+    ''' Changes colour only. FontFun records the control's current font alongside the new
+    ''' colour. The dialog's 16 custom colours are also saved to Q166.
     ''' </summary>
     Public Sub EditFont1(ByVal Qid As String)
         Try
-            FontDialog1.Font = Me.Controls(IdStr).Font
             ColorDialog1.Color = Me.Controls(IdStr).ForeColor
             ColorDialog1.ShowDialog()
-            Me.Controls(IdStr).Font = FontDialog1.Font
             Me.Controls(IdStr).ForeColor = ColorDialog1.Color
-            Dim tempStrs As String = FontFun(FontDialog1.Font, ColorDialog1.Color)
+            Dim tempStrs As String = FontFun(Me.Controls(IdStr).Font, ColorDialog1.Color)
             EditQNBase(Qid, tempStrs) '保存到数据库
 
             '自定义颜色q166

@@ -359,4 +359,41 @@ Public Class DrawTests
                    Assert.All(Winners(), Sub(w) Assert.Contains("(" & w & ")", page))
                End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Right-clicks the text (WM_CONTEXTMENU, the menu opens with it as SourceControl), clicks 字体颜色
+    ''' and answers the colour dialog with its first base colour: the text keeps its font and size,
+    ''' and the saved style string holds the new colour with that font.
+    ''' </summary>
+    Private Shared Sub PickColour(ByVal text As Control, ByVal item As ToolStripMenuItem, ByVal saved As Func(Of String))
+        Dim font = text.Font
+        Dim m = Message.Create(text.Handle, &H7B, text.Handle, New IntPtr(-1))
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(text, {m})
+        OnDialog(Sub(d)
+                     Click(d.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Where(Function(c) c.GetType().Name = "SmallColorControl").OrderBy(Function(c) c.Top).ThenBy(Function(c) c.Left).First())
+                     d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                 End Sub)
+        item.PerformClick()
+        item.Owner.Hide()
+        Assert.Equal(Color.FromArgb(255, 128, 128).ToArgb(), text.ForeColor.ToArgb())
+        Assert.Equal(font.Size, text.Font.Size)
+        Assert.StartsWith(String.Join(",", text.ForeColor.ToArgb(), font.Name, font.Size, ""), saved())
+    End Sub
+
+    <Fact>
+    Public Sub ColourMenuKeepsTheFontInTheDrawResultsAndCoverWindows()
+        UI.Reset()
+        Names(2)
+        Prizes("一等奖", 1, 1)
+        UI.Run(Sub()
+                   Dim f = Open()
+                   Round(f)
+                   Assert.Equal(42.0F, f.LJXName.Font.Size)
+                   PickColour(f.LJXName, f.ToolStripMenuItem, Function() CStr(Db.Scalar("select q13 from jiangxiang")))
+                   Key(Keys.F7)
+                   PickColour(UI.Forms.Form8.L45, UI.Forms.Form8.ToolStripMenuItem, Function() Q("q32"))
+                   Key(Keys.F1)
+                   PickColour(UI.Forms.Form9.L109, UI.Forms.Form9.ToolStripMenuItem, Function() Q("q110"))
+               End Sub)
+    End Sub
 End Class
