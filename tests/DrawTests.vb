@@ -361,14 +361,13 @@ Public Class DrawTests
     End Sub
 
     ''' <summary>
-    ''' Right-clicks the text (WM_CONTEXTMENU, the menu opens with it as SourceControl), clicks 字体颜色
+    ''' Right-clicks the text, clicks 字体颜色
     ''' and answers the colour dialog with its first base colour: the text keeps its font and size,
     ''' and the saved style string holds the new colour with that font.
     ''' </summary>
     Private Shared Sub PickColour(ByVal text As Control, ByVal item As ToolStripMenuItem, ByVal saved As Func(Of String))
         Dim font = text.Font
-        Dim m = Message.Create(text.Handle, &H7B, text.Handle, New IntPtr(-1))
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(text, {m})
+        RightClick(text)
         OnDialog(Sub(d)
                      Click(d.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Where(Function(c) c.GetType().Name = "SmallColorControl").OrderBy(Function(c) c.Top).ThenBy(Function(c) c.Left).First())
                      d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Issue 9: the results window Form8, the cover page Form9 and 查看中奖数据 (Form5).</summary>
 Public Class ResultsTests
     Private Const QiShu As String = "2024-05-01 10:00:00"
@@ -80,9 +78,7 @@ Public Class ResultsTests
         UI.Run(Sub()
                    Dim f9 = UI.Forms.Form9
                    f9.Show()
-                   ' A right click reaches a control as WM_CONTEXTMENU, which opens its menu with it as SourceControl.
-                   Dim m = Message.Create(f9.Handle, &H7B, f9.Handle, New IntPtr(-1))
-                   GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f9, {m})
+                   RightClick(f9)
                    Dim auto = f9.ToolStripMenuItemMainAuto
                    Assert.True(auto.Available)
                    auto.PerformClick()

@@ -96,6 +96,12 @@ Public Module UI
         Raise(ctl, "OnClick", EventArgs.Empty)
     End Sub
 
+    ''' <summary>A right click reaches a control as WM_CONTEXTMENU, which opens its menu with it as SourceControl.</summary>
+    Public Sub RightClick(ByVal ctl As Control)
+        Dim m = Message.Create(ctl.Handle, &H7B, ctl.Handle, New IntPtr(-1))
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {m})
+    End Sub
+
     ''' <summary>
     ''' Runs act on the next file, folder, font or colour dialog once it shows (Mono's DialogForm, one
     ''' not open before); if act fails the dialog is cancelled, so a test fails instead of hanging.
