@@ -22,7 +22,7 @@ Partial Public Class Form2
             kk = ""
             ' Q166 holds 16 integers, each followed by a comma, so the string ends with a comma.
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -40,7 +40,7 @@ Partial Public Class Form2
             EditQNBase("Q32", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -58,7 +58,7 @@ Partial Public Class Form2
             EditQNBase("Q51", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -76,7 +76,7 @@ Partial Public Class Form2
             EditQNBase("Q72", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -94,7 +94,7 @@ Partial Public Class Form2
             EditQNBase("Q10", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -112,7 +112,7 @@ Partial Public Class Form2
             EditQNBase("Q64", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -130,7 +130,7 @@ Partial Public Class Form2
             EditQNBase("Q103", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -148,7 +148,7 @@ Partial Public Class Form2
             EditQNBase("Q110", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -166,7 +166,7 @@ Partial Public Class Form2
             EditQNBase("Q114", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
@@ -269,7 +269,7 @@ Partial Public Class Form2
             EditQNBase("Q183", CuiQuFont)
             kk = ""
             For i As Integer = 0 To 15
-                kk = kk + ColorDialog1.CustomColors(i) & ","
+                kk = kk & ColorDialog1.CustomColors(i) & ","
             Next i
             EditQNBase("Q166", kk)
         Catch ex As Exception
