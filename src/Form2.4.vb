@@ -126,11 +126,11 @@ Partial Public Class Form2
     ''' Loads the selected tier into the edit controls.
     ''' </summary>
     Sub SetJX()
+        Dim Cn As OleDbConnection = Nothing
+        Dim Dr As OleDbDataReader = Nothing '读组织
         Try
             '打开数据库连接
-            Dim Cn As OleDbConnection
             Dim Cm As OleDbCommand
-            Dim Dr As OleDbDataReader '读组织
             Dim i As Integer, str As String
             If IsDBNull(ListBox1.SelectedIndex) Then
                 i = 1
@@ -384,7 +384,8 @@ Partial Public Class Form2
             Cn.Close()
             Cn = Nothing
         Catch ex As Exception
-
+            If Dr IsNot Nothing Then Dr.Close()
+            If Cn IsNot Nothing Then Cn.Close()
         End Try
         ' Runs even when the load above failed, so the combo box always reflects the current
         ' order.
@@ -509,6 +510,14 @@ Partial Public Class Form2
         End If
     End Sub
 
+    ''' <summary>
+    ''' The numeric boxes keep only text that IsNumeric accepts and CInt can convert, so a number
+    ''' that rounds to beyond the Integer range counts as not numeric.
+    ''' </summary>
+    Friend Shared Function IsIntegerText(ByVal text As String) As Boolean
+        Return IsNumeric(text) AndAlso Math.Round(CDbl(text)) >= Integer.MinValue AndAlso Math.Round(CDbl(text)) <= Integer.MaxValue
+    End Function
+
     Private Sub TJ14_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TJ14.TextChanged
         If isFirstPostBack = True Then
             Dim A, B, err_off As String
@@ -516,12 +525,12 @@ Partial Public Class Form2
             If IsDBNull(A) = True Then
                 err_off = ""
             Else
-                If IsNumeric(A) = False Then
+                If IsIntegerText(A) = False Then
                     err_off = ""
                 Else
                     ' CInt rounds, so "2.6" becomes "3". Typing "1." is already numeric and
                     ' becomes "1", and a lone "-" is cleared, so decimals and negatives cannot be
-                    ' typed one key at a time. Text beyond the Integer range makes CInt throw.
+                    ' typed one key at a time. Text beyond the Integer range is cleared.
                     err_off = CInt(A)
                 End If
             End If
@@ -559,7 +568,7 @@ Partial Public Class Form2
             If IsDBNull(A) = True Then
                 err_off = ""
             Else
-                If IsNumeric(A) = False Then
+                If IsIntegerText(A) = False Then
                     err_off = ""
                 Else
                     err_off = CInt(A)
@@ -597,7 +606,7 @@ Partial Public Class Form2
             If IsDBNull(A) = True Then
                 err_off = ""
             Else
-                If IsNumeric(A) = False Then
+                If IsIntegerText(A) = False Then
                     err_off = ""
                 Else
                     err_off = CInt(A)
