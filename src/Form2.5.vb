@@ -8,7 +8,7 @@ Partial Public Class Form2
     ''' kept to a whole number and saved on every edit. Writing the cleaned text back raises
     ''' TextChanged once more, and that stops because the text is then unchanged. CInt rounds halves
     ''' to even, so "2.5" becomes "2" and "3.5" becomes "4". "1e3" passes IsNumeric and becomes
-    ''' "1000". Any other text becomes "". A number beyond the Integer range makes CInt throw.
+    ''' "1000". Any other text becomes "". A number beyond the Integer range also becomes "".
     ''' </summary>
     Private Sub TJ17_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TJ17.TextChanged
         '文本框只能输入整数
@@ -17,7 +17,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -166,7 +166,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -202,7 +202,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -308,7 +308,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -360,7 +360,7 @@ Partial Public Class Form2
                     a = ""
                 ElseIf a = "r" Then
                     a = "r"
-                ElseIf IsNumeric(a) Then
+                ElseIf IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = "r"
@@ -423,11 +423,14 @@ Partial Public Class Form2
                 Dim PicSavPath As String = System.Windows.Forms.Application.StartupPath + "/images/"
                 ' A picture from outside the images folder is shrunk and copied into it under its
                 ' own file name. Any file there with that name is replaced.
-                Dim NewPic As Image = GetMinPic1(System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName))
-                ' A shrunk Bitmap has no source format, so Save writes PNG data whatever the
-                ' extension. An unshrunk picture keeps its own format.
-                NewPic.Save(PicSavPath + System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
-                NewPic = Nothing
+                Using SrcPic As Image = System.Drawing.Image.FromFile(Me.OpenFileDialog1.FileName)
+                    Dim NewPic As Image = GetMinPic1(SrcPic)
+                    ' A shrunk Bitmap has no source format, so Save writes PNG data whatever the
+                    ' extension. An unshrunk picture keeps its own format.
+                    NewPic.Save(PicSavPath + System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName))
+                    If NewPic IsNot SrcPic Then NewPic.Dispose()
+                    NewPic = Nothing
+                End Using
                 Fn = "images/" + System.IO.Path.GetFileName(Me.OpenFileDialog1.FileName)
             End If
             ' Q37 is saved before the thumbnail is built, so a thumbnail failure below still
@@ -474,7 +477,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -510,7 +513,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -546,7 +549,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -594,7 +597,7 @@ Partial Public Class Form2
                     a = ""
                 ElseIf a = "r" Then
                     a = "r"
-                ElseIf IsNumeric(a) Then
+                ElseIf IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = "r"
@@ -653,7 +656,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -670,7 +673,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -740,7 +743,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -757,7 +760,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -794,7 +797,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
@@ -812,7 +815,7 @@ Partial Public Class Form2
             If IsDBNull(a) Then
                 a = ""
             Else
-                If IsNumeric(a) Then
+                If IsIntegerText(a) Then
                     a = CInt(a)
                 Else
                     a = ""
