@@ -28,8 +28,11 @@ Partial Public Class Form2
                     ' A picture from anywhere else is resized and saved under its own file name in
                     ' the images folder, which must already exist. A failure here reaches the
                     ' outer Catch and shows its message.
-                    Dim picload As Image = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim srcPic As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Dim picload As Image = GetMinPic(srcPic)
                     picload.Save(dit + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                    picload.Dispose()
+                    srcPic.Dispose()
                     picload = Nothing
                     pic1 = "images/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -42,7 +45,9 @@ Partial Public Class Form2
                     ' the resized copy stays on the button. The copy is two pixels smaller than
                     ' the button in each direction.
                     image1.Dispose()
+                    Dim oldImg As Image = Button1.Image
                     Button1.Image = bmp
+                    If oldImg IsNot Nothing Then oldImg.Dispose()
                 Catch ex As Exception
 
                 End Try
@@ -106,7 +111,7 @@ Partial Public Class Form2
                 ' A file under the program folder is stored by its path relative to that folder.
                 ' Any other file is copied into Music, overwriting a file of the same name, and
                 ' stored as "Music/" plus its name. Music must exist, and any error here is
-                ' swallowed without a message.
+                ' shown in a message.
                 If Microsoft.VisualBasic.Left(poft1, Len(path)) = path Then poft1 = Microsoft.VisualBasic.Right(Replace(poft1, path, ""), Len(Replace(poft1, path, "")) - 1) Else System.IO.File.Copy(poft1, Application.StartupPath + "/Music/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName), True) : poft1 = "Music/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName)
 
                 EditTextSub(poft1, "q17", 1)
@@ -115,6 +120,7 @@ Partial Public Class Form2
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -153,6 +159,8 @@ Partial Public Class Form2
     ''' </summary>
     Private Function PlayMidiFile(ByVal MusicFile As String) As Boolean
         Try
+            ' The stored path is relative to the program folder, not to the working directory.
+            MusicFile = Application.StartupPath + "/" + MusicFile
             ' 判断MIDI文件是否存在 
             If Not System.IO.File.Exists(MusicFile) Then Return False
             If Microsoft.VisualBasic.Right(MusicFile, 4).ToLower = ".wav" Then
@@ -171,7 +179,7 @@ Partial Public Class Form2
             End If
         Catch ex As Exception
         End Try
-        Return False
+        Return PlayMidiFile
     End Function
     ''' <summary>
     ''' The result of the MCI stop command decides the return value. Close is sent regardless, which
@@ -200,6 +208,7 @@ Partial Public Class Form2
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -293,9 +302,9 @@ Partial Public Class Form2
             text = T59.Text
             ' Keeps the box an integer or empty. Non-numeric text becomes "", and numeric text is
             ' rounded by CInt, so "2.5" becomes "2", "3.5" becomes "4" and "007" becomes "7". A
-            ' number outside the Integer range makes CInt throw, and this handler has no Try.
+            ' number outside the Integer range also becomes "".
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -314,7 +323,7 @@ Partial Public Class Form2
             Dim text As String
             text = T60.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -331,7 +340,7 @@ Partial Public Class Form2
             Dim text As String
             text = T61.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -348,7 +357,7 @@ Partial Public Class Form2
             Dim text As String
             text = T62.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -374,6 +383,7 @@ Partial Public Class Form2
 
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -413,7 +423,7 @@ Partial Public Class Form2
             Dim text As String
             text = T78.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -430,7 +440,7 @@ Partial Public Class Form2
             Dim text As String
             text = T79.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -447,7 +457,7 @@ Partial Public Class Form2
             Dim text As String
             text = T80.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -464,7 +474,7 @@ Partial Public Class Form2
             Dim text As String
             text = T81.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -523,7 +533,7 @@ Partial Public Class Form2
             Dim text As String
             text = T86.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -540,7 +550,7 @@ Partial Public Class Form2
             Dim text As String
             text = T87.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -571,7 +581,7 @@ Partial Public Class Form2
             Dim text As String
             text = T47.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
@@ -588,7 +598,7 @@ Partial Public Class Form2
             Dim text As String
             text = T48.Text
             If IsDBNull(text) Then text = ""
-            If Not (IsNumeric(text)) Then text = ""
+            If Not (IsIntegerText(text)) Then text = ""
             If (IsNumeric(text)) Then
                 text = CInt(text)
             End If
