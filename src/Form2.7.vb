@@ -7,7 +7,7 @@ Partial Public Class Form2
     ''' <summary>
     ''' A non-numeric entry clears the box. A numeric one is rounded by CInt to a whole number,
     ''' using round-half-to-even, so 2.5 becomes 2 and 3.5 becomes 4. A value outside the Int32
-    ''' range makes CInt throw, and this handler has no Try block.
+    ''' range clears the box as well.
     ''' </summary>
     Private Sub T33_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles T33.TextChanged
         ' Nothing is saved unless isFirstPostBack is True. All the other handlers on this form
@@ -16,7 +16,7 @@ Partial Public Class Form2
             Dim t As String = T33.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -33,7 +33,7 @@ Partial Public Class Form2
             Dim t As String = T27.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -74,7 +74,7 @@ Partial Public Class Form2
             Dim t As String = T70.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -90,7 +90,7 @@ Partial Public Class Form2
             Dim t As String = T71.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -127,7 +127,7 @@ Partial Public Class Form2
             Dim t As String = T68.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -143,7 +143,7 @@ Partial Public Class Form2
             Dim t As String = T69.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -181,7 +181,7 @@ Partial Public Class Form2
             Dim t As String = T11.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -197,7 +197,7 @@ Partial Public Class Form2
             Dim t As String = T12.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -242,7 +242,7 @@ Partial Public Class Form2
             Dim t As String = T65.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -257,7 +257,7 @@ Partial Public Class Form2
             Dim t As String = T66.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -272,7 +272,7 @@ Partial Public Class Form2
             Dim t As String = T53.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -287,7 +287,7 @@ Partial Public Class Form2
             Dim t As String = T54.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -302,7 +302,7 @@ Partial Public Class Form2
             Dim t As String = T55.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -317,7 +317,7 @@ Partial Public Class Form2
             Dim t As String = T56.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -350,13 +350,16 @@ Partial Public Class Form2
         conn = New OleDbConnection
         conn.ConnectionString = DB_CnStr()
         conn.Open()
-        Dim myCommand As OleDbCommand
-        myCommand = New OleDbCommand
-        Dim strSQL As String
-        strSQL = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
-        myCommand = New OleDbCommand(strSQL, conn)
-        myCommand.ExecuteNonQuery()
-        conn.Close()
+        Try
+            Dim myCommand As OleDbCommand
+            myCommand = New OleDbCommand
+            Dim strSQL As String
+            strSQL = "update qnbase set [q91]='-1',[q92]='0' where [q0]=1"
+            myCommand = New OleDbCommand(strSQL, conn)
+            myCommand.ExecuteNonQuery()
+        Finally
+            conn.Close()
+        End Try
         conn = Nothing
         LZhuangTai.Text = "抽奖尚未开始"
         ' JXEdit is set only after the database update has run. If the update throws, the flag is
@@ -446,6 +449,7 @@ Partial Public Class Form2
                 PlayMidiFile(fp)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -593,7 +597,7 @@ Partial Public Class Form2
             Dim t As String = TJ43.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -629,7 +633,7 @@ Partial Public Class Form2
             Dim t As String = TJ44.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
@@ -688,8 +692,11 @@ Partial Public Class Form2
                     ' Any other picture is shrunk with GetMinPic and saved into images/ under its
                     ' own name, replacing a file of that name.
                     p = Application.StartupPath + "/images/"
-                    Dim kk As Image = GetMinPic(Image.FromFile(OpenFileDialog1.FileName))
+                    Dim src As Image = Image.FromFile(OpenFileDialog1.FileName)
+                    Dim kk As Image = GetMinPic(src)
                     kk.Save(p + Path.GetFileName(OpenFileDialog1.FileName))
+                    kk.Dispose()
+                    src.Dispose()
                     kk = Nothing
                     tstr = "images/" + Path.GetFileName(OpenFileDialog1.FileName)
                 End If
@@ -740,7 +747,7 @@ Partial Public Class Form2
                 PlayMidiFile(fp)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -767,7 +774,7 @@ Partial Public Class Form2
             Dim t As String = T111.Text
             If IsDBNull(t) Then
                 t = ""
-            ElseIf IsNumeric(t) = False Then
+            ElseIf IsIntegerText(t) = False Then
                 t = ""
             Else
                 t = CInt(t)
