@@ -17,7 +17,7 @@ Partial Public Class Form2
             Dim tmp As String = T112.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -35,7 +35,7 @@ Partial Public Class Form2
             Dim tmp As String = T115.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -49,7 +49,7 @@ Partial Public Class Form2
             Dim tmp As String = T116.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -195,9 +195,11 @@ Partial Public Class Form2
                     ' A file from anywhere else is shrunk by GetMinPic1 and written into images
                     ' under its own file name. The stored path is always relative to StartupPath.
                     Dim pathss As String = Application.StartupPath + "/images/"
-                    Dim img = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
-                    img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
-                    img = Nothing
+                    Using src As Image = Image.FromFile(OpenFileDialog1.FileName)
+                        Dim img = GetMinPic1(src)
+                        img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                        img = Nothing
+                    End Using
                     savepath = "images/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
 
@@ -232,7 +234,7 @@ Partial Public Class Form2
             Dim tmp As String = T123.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -246,7 +248,7 @@ Partial Public Class Form2
             Dim tmp As String = T124.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -260,7 +262,7 @@ Partial Public Class Form2
             Dim tmp As String = T125.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -274,7 +276,7 @@ Partial Public Class Form2
             Dim tmp As String = T126.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -310,9 +312,11 @@ Partial Public Class Form2
                     savepath = Strings.Right(Replace(OpenFileDialog1.FileName, Application.StartupPath, ""), (Len(Replace(OpenFileDialog1.FileName, Application.StartupPath, ""))) - 1)
                 Else
                     Dim pathss As String = Application.StartupPath + "/images/"
-                    Dim img = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
-                    img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
-                    img = Nothing
+                    Using src As Image = Image.FromFile(OpenFileDialog1.FileName)
+                        Dim img = GetMinPic1(src)
+                        img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                        img = Nothing
+                    End Using
                     savepath = "images/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
 
@@ -337,7 +341,7 @@ Partial Public Class Form2
             Dim tmp As String = T129.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -351,7 +355,7 @@ Partial Public Class Form2
             Dim tmp As String = T130.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -365,7 +369,7 @@ Partial Public Class Form2
             Dim tmp As String = T131.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -379,7 +383,7 @@ Partial Public Class Form2
             Dim tmp As String = T132.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -415,9 +419,11 @@ Partial Public Class Form2
                     savepath = Strings.Right(Replace(OpenFileDialog1.FileName, Application.StartupPath, ""), (Len(Replace(OpenFileDialog1.FileName, Application.StartupPath, ""))) - 1)
                 Else
                     Dim pathss As String = Application.StartupPath + "/images/"
-                    Dim img = GetMinPic1(Image.FromFile(OpenFileDialog1.FileName))
-                    img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
-                    img = Nothing
+                    Using src As Image = Image.FromFile(OpenFileDialog1.FileName)
+                        Dim img = GetMinPic1(src)
+                        img.Save(pathss + System.IO.Path.GetFileName(OpenFileDialog1.FileName))
+                        img = Nothing
+                    End Using
                     savepath = "images/" + System.IO.Path.GetFileName(OpenFileDialog1.FileName)
                 End If
 
@@ -443,7 +449,7 @@ Partial Public Class Form2
             Dim tmp As String = T135.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -457,7 +463,7 @@ Partial Public Class Form2
             Dim tmp As String = T136.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -471,7 +477,7 @@ Partial Public Class Form2
             Dim tmp As String = T137.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -485,7 +491,7 @@ Partial Public Class Form2
             Dim tmp As String = T138.Text
             If IsDBNull(tmp) Then
                 tmp = ""
-            ElseIf Not (IsNumeric(tmp)) Then
+            ElseIf Not (IsIntegerText(tmp)) Then
                 tmp = ""
             Else
                 tmp = CInt(tmp)
@@ -667,14 +673,14 @@ Partial Public Class Form2
             ' These paths are relative to the current working directory, not StartupPath. The
             ' hover images load only while the program runs from its own folder; otherwise the
             ' exception is ignored and the panel keeps its image.
-            Me.ZuiXiaoHua.BackgroundImage = System.Drawing.Image.FromFile("images/sys/zuixiao_bg.png")
+            SwapBackgroundImage(Me.ZuiXiaoHua, "images/sys/zuixiao_bg.png")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub ZuiXiaoHua_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZuiXiaoHua.MouseLeave
         Try
-            Me.ZuiXiaoHua.BackgroundImage = System.Drawing.Image.FromFile("images/sys/zuixiao.png")
+            SwapBackgroundImage(Me.ZuiXiaoHua, "images/sys/zuixiao.png")
         Catch ex As Exception
         End Try
     End Sub
@@ -685,16 +691,22 @@ Partial Public Class Form2
 
     Private Sub GuanBi_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseHover
         Try
-            Me.GuanBi.BackgroundImage = System.Drawing.Image.FromFile("images/sys/guanbi_bg.png")
+            SwapBackgroundImage(Me.GuanBi, "images/sys/guanbi_bg.png")
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub GuanBi_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GuanBi.MouseLeave
         Try
-            Me.GuanBi.BackgroundImage = System.Drawing.Image.FromFile("images/sys/guanbi.png")
+            SwapBackgroundImage(Me.GuanBi, "images/sys/guanbi.png")
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub SwapBackgroundImage(ByVal target As Control, ByVal path As String)
+        Dim old As Image = target.BackgroundImage
+        target.BackgroundImage = System.Drawing.Image.FromFile(path)
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
     ''' <summary>
