@@ -274,9 +274,12 @@ Partial Public Class Form2
         ' Q8 is the list count before the insert, which is the new row's position at the end. Q9
         ' is stamped in 24-hour local time.
         sql += " values('新奖项','" & (ListBox1.Items.Count) & "','" & Format(Now(), "yyyy-MM-dd HH:mm:ss") & "','0','175','320','1','1','1','10','20','300','r','居中对齐','200','200','350','r','0','220','220')"
-        ObjCommand = New OleDbCommand(sql, ObjConnection)
-        ObjCommand.ExecuteNonQuery()
-        ObjConnection.Close()
+        Try
+            ObjCommand = New OleDbCommand(sql, ObjConnection)
+            ObjCommand.ExecuteNonQuery()
+        Finally
+            ObjConnection.Close()
+        End Try
         ObjConnection = Nothing
         ' ShowJX must reload before the selection is set, otherwise the new row is not in ListBox1
         ' yet.
@@ -304,9 +307,12 @@ Partial Public Class Form2
                 ' JiangXiangArr runs parallel to ListBox1: entry i holds the Q0 key of list item
                 ' i. This is why the reorder handlers swap both together.
                 sql = "delete * from jiangxiang where [q0]=" & CInt(JiangXiangArr(sj)) & ""
-                ObjCommand = New OleDbCommand(sql, ObjConnection)
-                ObjCommand.ExecuteNonQuery()
-                ObjConnection.Close()
+                Try
+                    ObjCommand = New OleDbCommand(sql, ObjConnection)
+                    ObjCommand.ExecuteNonQuery()
+                Finally
+                    ObjConnection.Close()
+                End Try
                 ObjConnection = Nothing
             End If
         End If
@@ -474,6 +480,9 @@ Partial Public Class Form2
                 End If
             Next
         Catch ex As Exception
+            MsgBox(ex.Message)
+            Panel7.Visible = False
+            Exit Sub
         End Try
         ' Maximum equals the number of names, so Value reaches Maximum exactly on the last row.
         ProgressBar1.Maximum = ChouJiangHaoMaArr.Length
@@ -509,9 +518,12 @@ Partial Public Class Form2
         Dim s1 As String = ""
         s1 = "INSERT INTO jiangxiang(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8,Q9,Q10,Q11,Q12,Q13,Q14,Q15,Q16,Q17,Q18,Q19,Q20,Q21,Q22,Q23,Q24,Q25,Q26,Q27,Q28,Q29,Q30,Q31,Q32,Q33,Q34,Q35,Q36,Q37,Q38,Q39,Q40,Q41,Q42,Q43,Q44,Q45)"
         s1 = s1 & " SELECT '" & sName & "',Q2,Q3,Q4,Q5,Q6,Q7," & sQ8Int & ",'" & Format(Now(), "yyyy-MM-dd HH:mm:ss") & "',Q10,Q11,Q12,Q13,Q14,Q15,Q16,Q17,Q18,Q19,Q20,Q21,Q22,Q23,Q24,Q25,Q26,Q27,Q28,Q29,Q30,Q31,Q32,Q33,Q34,Q35,Q36,Q37,Q38,Q39,Q40,Q41,Q42,Q43,Q44,Q45 FROM jiangxiang WHERE Q0=" & ComboBox1.SelectedValue & " "
-        ObjCommand = New OleDbCommand(s1, ObjConnection)
-        ObjCommand.ExecuteNonQuery()
-        ObjConnection.Close()
+        Try
+            ObjCommand = New OleDbCommand(s1, ObjConnection)
+            ObjCommand.ExecuteNonQuery()
+        Finally
+            ObjConnection.Close()
+        End Try
         ObjConnection = Nothing
     End Sub
 
