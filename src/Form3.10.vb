@@ -188,6 +188,7 @@ Partial Public Class Form3
                     RStr = ""
                     ' MCI returns 0 on success.
                     ReturnBool = mciSendStringA(RStr1, RStr, 0, 0) = 0
+                    Return ReturnBool
                 End If
             End If
         Catch ex As Exception
@@ -342,8 +343,11 @@ Partial Public Class Form3
 
 
         DPHD_CMD = New OleDbCommand(StrSql, DPHD_CNT)
-        DPHD_CMD.ExecuteNonQuery()
-        DPHD_CNT.Close()
+        Try
+            DPHD_CMD.ExecuteNonQuery()
+        Finally
+            DPHD_CNT.Close()
+        End Try
         DPHD_CNT = Nothing
         ShowJX()
         ' Example with DangQianJiangXiang = 3: the JMYZ path ends at 4 and stores 5 as Q91,
@@ -580,8 +584,13 @@ Partial Public Class Form3
         StrSql = "update qnbase set [" & TopIntId & "]='" & TopIntVal & "',[" & LeftIntId & "]='" & LeftIntVal & "' where [q0]=1"
 
         DPHD_CMD = New OleDbCommand(StrSql, DPHD_CNT)
-        DPHD_CMD.ExecuteNonQuery()
-        DPHD_CNT.Close()
+        Try
+            DPHD_CMD.ExecuteNonQuery()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            DPHD_CNT.Close()
+        End Try
         DPHD_CNT = Nothing
     End Sub
     Private Sub L25_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles L25.MouseDown
