@@ -253,7 +253,7 @@ Partial Public Class Form3
             EditQNBase(Qid, MuanZi)
 
         Catch ex As Exception
-            Exit Sub
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Public Sub EditFont1(ByVal Qid As String)
@@ -290,7 +290,7 @@ Partial Public Class Form3
             ' skips the rest.
             EditQNBase("Q166", CustomColorsStr)
         Catch ex As Exception
-            Exit Sub
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -298,6 +298,7 @@ Partial Public Class Form3
         Dim adoCn As New OleDbConnection()
         adoCn.ConnectionString = DB_CnStr()
         adoCn.Open()  '打开数据库连接
+        Try
 
         Dim cmd As New OleDbCommand()
         ' The column name is joined into the SQL text, so Q must be a known column name. Only
@@ -309,7 +310,9 @@ Partial Public Class Form3
         ' value is stored as an empty string.
         cmd.Parameters.AddWithValue("?", If(QZhi, ""))
         cmd.ExecuteNonQuery()
-        adoCn.Close()  '关闭数据库连接
+        Finally
+            adoCn.Close()  '关闭数据库连接
+        End Try
         adoCn = Nothing
     End Sub
 
@@ -392,6 +395,8 @@ Partial Public Class Form3
                                 FontDialog1.Font = pControl.Font
                                 FontDialog1.Color = pControl.ForeColor
                                 FontDialog1.ShowDialog()
+                                Dim TheStr As String = FontFun(FontDialog1.Font, FontDialog1.Color)
+                                EditJiangxXiang("Q21", TheStr)
                                 pTextBox = FontDialog1.Font
                                 JXTxtFont = FontDialog1.Font
                                 pColor = FontDialog1.Color
@@ -399,11 +404,11 @@ Partial Public Class Form3
                                 pWidth = pControl.Width
                                 pHeight = pControl.Height
 
-                                Dim TheStr As String = FontFun(FontDialog1.Font, FontDialog1.Color)
-                                EditJiangxXiang("Q21", TheStr)
                                 JiangXiangTxtFontArr(YiChouWanJiangId) = TheStr
 
                             Catch ex As Exception
+                                MessageBox.Show(ex.Message)
+                                Exit Sub
                             End Try
                         End If
                         ' The loop stops at the first "JX" label whether or not it matched, so
@@ -474,6 +479,8 @@ Partial Public Class Form3
                                 EditQNBase("Q166", CustomColorsStr)
                                 JiangXiangTxtFontArr(YiChouWanJiangId) = TheStr
                             Catch ex As Exception
+                                MessageBox.Show(ex.Message)
+                                Exit Sub
                             End Try
                         End If
                         Exit For
