@@ -12,6 +12,7 @@ Partial Public Class Form3
         Dim iHang As Integer = 0
         Dim xHang As Integer = 0
         ' The previous screen's controls are removed first, so each call shows only the new picks.
+        IsJXTextDispose(Me.Panel1.Controls)
         Me.Panel1.Controls.Clear()
         JXLinShiZongWidth = 0
         ' Column widths are measured once per call from the sample text JXMaxArr(i), not from the
@@ -50,7 +51,7 @@ Partial Public Class Form3
                     End If
                     ' An entry's fields are separated by "÷≡√". The entry needs at least
                     ' UBound(zdArr)+1 fields, because str1(iLie) is read for each column.
-                    Dim str1() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    Dim str1() As String = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     ' With ST172 = 0 a header row is drawn, but only while xHang is 0, so it
                     ' appears once above each column block.
                     If ST172 = 0 Then
@@ -186,7 +187,7 @@ Partial Public Class Form3
                     If xhBool = True Then
                         xLieJiangHaoMa = xLieJiangHaoMa + 1
                     End If
-                    Dim str1() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    Dim str1() As String = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     If ST172 = 0 Then
                         xLie = 0
                         If xHang = 0 Then
@@ -310,7 +311,8 @@ Partial Public Class Form3
 
             For i = 0 To MeiPingXianShi - 1
 
-                Dim str111() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                IMGLieJiangHaoMa = Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))
+                Dim str111() As String = Split(ChouJiangMingDanArr(IMGLieJiangHaoMa), "÷≡√")
 
                 Dim JXlbN As System.Windows.Forms.Label
                 JXlbN = New System.Windows.Forms.Label
@@ -320,7 +322,6 @@ Partial Public Class Form3
                 JXPic.Name = "JXIMG_" & i & "_" & 0
                 JXlbN.ForeColor = JXTxtColor
                 JXlbN.Font = JXTxtFont
-                IMGLieJiangHaoMa = Int(Rnd() * UBound(ChouJiangMingDanArr))
                 Dim xLabHeight As Integer
                 ' With serials on, field 0 belongs to the serial column, so the caption uses field
                 ' 1 and that column's height. Entries then need at least two fields.
