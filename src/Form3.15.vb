@@ -155,13 +155,16 @@ Partial Public Class Form3
         Dim MyConn As New OleDb.OleDbConnection
         MyConn.ConnectionString = DB_CnStr
         MyConn.Open()
+        Try
         Dim myCom As New OleDb.OleDbCommand
         ' CInt turns the id into a whole number before it goes into the SQL text. An id that is
         ' not a number throws here.
         Dim Sql As String = "update shuju set [q12]='1' where [q0]=" & CInt(Sid) & ""
         myCom = New OleDb.OleDbCommand(Sql, MyConn)
         myCom.ExecuteNonQuery()
+        Finally
         MyConn.Close()
+        End Try
         MyConn = Nothing
     End Sub
 
@@ -315,7 +318,9 @@ Partial Public Class Form3
                     strW = Trim(Replace(CStr(ZhongArr(q)), "÷≡√", "  "))
                 End If
                 sf.Alignment = StringAlignment.Center
-                e.Graphics.DrawString(strW, PrintFont, New Pen(PrintColor, 1).Brush, New Rectangle(PjTop + PjLie * KuanD, PjTopYd + PjRow * GaoD, KuanD, GaoD), sf)
+                Using PrintBrush As New SolidBrush(PrintColor)
+                    e.Graphics.DrawString(strW, PrintFont, PrintBrush, New Rectangle(PjTop + PjLie * KuanD, PjTopYd + PjRow * GaoD, KuanD, GaoD), sf)
+                End Using
                 ' After the last column, PjLie becomes -1 and the increment below brings it to 0,
                 ' so the next entry starts a new row.
                 If PjLie = PrintLieInt - 1 Then
@@ -356,7 +361,7 @@ Partial Public Class Form3
             End If
             '============打印表格
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
