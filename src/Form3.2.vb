@@ -41,10 +41,10 @@ Partial Public Class Form3
 
         SqlRead = Cmd.ExecuteReader
         tempSqlInt = 0
-        ' This keeps only slot 0. Each accepted row fills the last slot and then grows the array
+        ' This resets the array to one empty slot. Each accepted row fills the last slot and then grows the array
         ' by one, so the array always ends with one empty slot.
-        ReDim Preserve GunDongShuJuArr(0)
-        ReDim Preserve GunDongShuJuIMGArr(0)
+        ReDim GunDongShuJuArr(0)
+        ReDim GunDongShuJuIMGArr(0)
         Do While SqlRead.Read
             ' In draw-all mode only Q5=0 rows are kept; otherwise Q5 values 0 and 1 are both kept.
             If ChuJiangFangShi = True Then
@@ -158,7 +158,7 @@ Partial Public Class Form3
             If ChuJiangFangShi = True Then '全抽
                 Cmd = New System.Data.OleDb.OleDbCommand("select top " & TopInt & " * from mingdan where q3='' and q5=0 order by rnd([q0])", Cn)
             Else
-                Cmd = New System.Data.OleDb.OleDbCommand("select top " & TopInt & " * from mingdan where q3='' and q5=0 or q5=1 order by rnd([q0])", Cn)
+                Cmd = New System.Data.OleDb.OleDbCommand("select top " & TopInt & " * from mingdan where q3='' and (q5=0 or q5=1) order by rnd([q0])", Cn)
             End If
         End If
 
@@ -309,17 +309,18 @@ Partial Public Class Form3
         End If
     End Sub
     ''' <summary>
-    ''' Each PictureBox is expected to have an Image; its image is disposed along with the control.
+    ''' Disposes every control in the collection, and a PictureBox's image along with it.
     ''' </summary>
     Public Sub IsJXTextDispose(ByVal objs As System.Windows.Forms.Control.ControlCollection)
         Dim tempcon As System.Windows.Forms.Control
         Dim box As System.Windows.Forms.PictureBox
-        For Each tempcon In objs
+        For idx As Integer = objs.Count - 1 To 0 Step -1
+            tempcon = objs(idx)
             If TypeOf (tempcon) Is System.Windows.Forms.PictureBox Then
                 box = tempcon
-                box.Image.Dispose()
-                tempcon.Dispose()
+                If box.Image IsNot Nothing Then box.Image.Dispose()
             End If
+            tempcon.Dispose()
         Next
     End Sub
     ''' <summary>
