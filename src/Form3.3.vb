@@ -181,7 +181,11 @@ Partial Public Class Form3
                 Dim oldimg As System.Drawing.Image = System.Drawing.Image.FromFile(JiangXiangJPImgArr(DangQianJiangXiang))
                 img = New System.Drawing.Bitmap(oldimg)
                 oldimg.Dispose()
+                Dim previmg As Image = LJPImg.BackgroundImage
                 LJPImg.BackgroundImage = img
+                If previmg IsNot Nothing Then
+                    previmg.Dispose()
+                End If
 
             Catch ex As Exception
                 LJPImg.BackgroundImage = Nothing
@@ -322,6 +326,9 @@ Partial Public Class Form3
         reader2 = sqlcm.ExecuteReader
 
         ' Checkboxes from an earlier call are removed before the new list is built.
+        For i As Integer = Panel15.Controls.Count - 1 To 0 Step -1
+            Panel15.Controls(i).Dispose()
+        Next
         Panel15.Controls.Clear()
 
         Do While reader2.Read
