@@ -54,11 +54,12 @@ Partial Public Class Form3
         Dim cmd As OleDbCommand
         conn.ConnectionString = DB_CnStr()
         conn.Open()
+        Dim dr As OleDbDataReader = Nothing
+        Try
         ' Only the settings row with Q0 = 1 is read. If there is none, the whole If block is
         ' skipped, including the entrant and prize checks, and the form opens with the field
         ' defaults.
         cmd = New OleDbCommand("select * from qnbase where Q0=1", conn)
-        Dim dr As OleDbDataReader
         dr = cmd.ExecuteReader
 
         Dim l0 As String
@@ -256,7 +257,7 @@ Partial Public Class Form3
                     ' Adding Bounds.Left places the form on the chosen monitor of a side-by-side
                     ' layout, not on the primary one.
                     Me.Left = Screen.AllScreens(num).Bounds.Left + (Screen.AllScreens(num).Bounds.Width - Me.Width) / 2 '^(Screen.AllScreens(1).Bounds.Left）实现平行屏幕
-                    Me.Top = (Screen.AllScreens(num).Bounds.Height - Me.Height) / 2
+                    Me.Top = Screen.AllScreens(num).Bounds.Top + (Screen.AllScreens(num).Bounds.Height - Me.Height) / 2
                     WindowState = FormWindowState.Normal
                 End If
             Catch ex As Exception
@@ -283,7 +284,7 @@ Partial Public Class Form3
                 MinimizeBox = True
                 MaximizeBox = True
                 ControlBox = True
-                Me.Text = dr.Item("Q20")
+                Me.Text = dr.Item("Q20").ToString
                 If IsDBNull(dr.Item("Q42")) Then
                     Me.Width = "800"
                 ElseIf dr.Item("Q42") = "" Then
@@ -1112,6 +1113,10 @@ Partial Public Class Form3
         dr.Close()
         conn.Close()
         conn = Nothing
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If conn IsNot Nothing Then conn.Close()
+        End Try
         ' The ticker text is built only after all ticker settings and the 30-winner rule have been
         ' applied, and only if the ticker is still visible.
         If Panel2.Visible Then PaoMaDengTxt()
