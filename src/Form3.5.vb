@@ -271,9 +271,9 @@ Partial Public Class Form3
         ComboBox1.DisplayMember = "Q1"
         ComboBox1.ValueMember = "Q0"
 
-        ' Both pickers are bound to the same DataTable within one form. They share a binding
-        ' position, so changing the selection in one also moves the other.
-        ComboBox2.DataSource = dt1
+        ' Both pickers show the same DataTable. The second one is bound through its own DataView,
+        ' so each picker keeps its own binding position and selection.
+        ComboBox2.DataSource = New DataView(dt1)
         ComboBox2.DisplayMember = "Q1"
         ComboBox2.ValueMember = "Q0"
 
@@ -324,6 +324,7 @@ Partial Public Class Form3
         str_ImgWidth = ""
         str_ImgHeight = ""
         str_ImgFangShi = ""
+        Try
         Do While rd.Read
             ' Q8 of every row is rewritten to its 0-based read position. This closes gaps, and
             ' ties are broken by higher Q0 first. It uses a second connection while this reader is
@@ -367,9 +368,11 @@ Partial Public Class Form3
             str_ImgFangShi = str_ImgFangShi & rd.Item("Q45") & "_^*"
             i = i + 1
         Loop
+        Finally
         rd.Close()
         conJX.Close()
         conJX = Nothing
+        End Try
 
         JiangXiangIdArr = Split(str_ID, "_^*")
         JiangXiangNameArr = Split(str_Name, "_^*")
