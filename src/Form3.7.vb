@@ -70,6 +70,7 @@ Partial Public Class Form3
         Dim mydal As OleDbConnection = New OleDbConnection
         mydal.ConnectionString = DB_CnStr()
         mydal.Open()
+        Try
         Dim mycmd As OleDbCommand = New OleDbCommand
         Dim mytitle As String
         Dim xx_q1 As String
@@ -157,8 +158,10 @@ Partial Public Class Form3
             YiZhongJiangMingDanStr = YiZhongJiangMingDanStr & mytitle1 & Space(4) & vbCrLf
         Next
 
+        Finally
         mydal.Close()
         mydal = Nothing
+        End Try
 
         If Panel2.Visible = True Then
             PaoMaDengTxt()
@@ -285,6 +288,7 @@ Partial Public Class Form3
         Dim mydal As OleDbConnection = New OleDbConnection
         mydal.ConnectionString = DB_CnStr()
         mydal.Open()
+        Try
         mycmd = New OleDbCommand
         ' Column names are concatenated into the SQL text, while the values are bound as
         ' parameters.
@@ -295,8 +299,10 @@ Partial Public Class Form3
         mycmd.Parameters.AddWithValue("@q0", YiChouWanJiang)
         mycmd.ExecuteNonQuery()
 
+        Finally
         mydal.Close()
         mydal = Nothing
+        End Try
     End Sub
 
     Public Sub WeiZhiJiangTopLeftAll(TopIntId As String, LeftIntId As String, TopIntVal As String, LeftIntVal As String)
@@ -305,6 +311,7 @@ Partial Public Class Form3
         Dim mydal As OleDbConnection = New OleDbConnection
         mydal.ConnectionString = DB_CnStr()
         mydal.Open()
+        Try
         mycmd = New OleDbCommand
         ' With no WHERE clause, every prize row gets the same position.
         Dim mycmdstr As String = "update jiangxiang set [" & TopIntId & "]=?,[" & LeftIntId & "]=?"
@@ -313,8 +320,10 @@ Partial Public Class Form3
         mycmd.Parameters.AddWithValue("@LeftIntVal", LeftIntVal)
         mycmd.ExecuteNonQuery()
 
+        Finally
         mydal.Close()
         mydal = Nothing
+        End Try
     End Sub
 
 End Class
