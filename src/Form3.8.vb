@@ -15,6 +15,7 @@ Partial Public Class Form3
         Dim ib2 As Integer = 0
         ' Clearing first drops the previous screen's controls before anything is measured or
         ' placed.
+        IsJXTextDispose(Panel1.Controls)
         Panel1.Controls.Clear()
         JXLinShiZongWidth = 0
         ' Column widths come from LabelJX's size after it is given the widest sample text, so
@@ -44,9 +45,9 @@ Partial Public Class Form3
                         xhInt = xhInt + 1
                     End If
                     ' A record holds its fields separated by "÷≡√" and needs at least
-                    ' UBound(zdArr) + 1 of them. The index lies in 0 to UBound - 1. Picks are
+                    ' UBound(zdArr) + 1 of them. The index lies in 0 to UBound. Picks are
                     ' independent, so the same name can appear more than once on a screen.
-                    XianShiArr = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    XianShiArr = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     ' ST172 is compared with a number, so it must hold numeric text. The same
                     ' holds for ST164 and ST169.
                     If ST172 = 0 Then '如果表头 0显示 1不显示
@@ -167,7 +168,7 @@ Partial Public Class Form3
                     If xhBool = True Then
                         xhInt = xhInt + 1
                     End If
-                    XianShiArr = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    XianShiArr = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     If ST172 = 0 Then '如果表头 0显示 1不显示
                         ypk = 0
                         If ypk2 = 0 Then '如果是第0行
@@ -287,7 +288,8 @@ Partial Public Class Form3
                 End If
             End If
             For jkyi = 0 To MeiPingXianShi - 1 '显示每个人
-                XianShiArr = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                Sjs1 = Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))
+                XianShiArr = Split(ChouJiangMingDanArr(Sjs1), "÷≡√")
 
                 Dim labelX As New Label
                 Dim picBox As New PictureBox
@@ -295,7 +297,6 @@ Partial Public Class Form3
                 picBox.Name = "JXIMG_" & jkyi & "_0"
                 labelX.ForeColor = JXTxtColor
                 labelX.Font = JXTxtFont
-                Sjs1 = Int(Rnd() * UBound(ChouJiangMingDanArr))
                 If xhBool = True Then
                     ' With serial numbering on, field 1 is the caption and its row height is used,
                     ' so records need at least two fields.
