@@ -127,13 +127,13 @@ Partial Public Class Form3
                                         Dim theImage As Image = Image.FromFile(Application.StartupPath & BianHuaIMG(CNameArr(1)))
                                         Dim theBitmap As Bitmap = New Bitmap(theImage)
                                         theImage.Dispose()
-                                        cc.Image = theBitmap
+                                        SetBoxImage(cc, theBitmap)
                                     Catch ex As Exception
                                         Try
                                             ' If the photo is missing or unreadable, a fallback
                                             ' image is shown. If that also fails, the old image
                                             ' stays.
-                                            cc.Image = Image.FromFile(Application.StartupPath & "/images/sys/error.png")
+                                            SetBoxImage(cc, LoadImageCopy(Application.StartupPath & "/images/sys/error.png"))
                                         Catch ex2 As Exception
                                         End Try
                                     End Try
@@ -142,10 +142,10 @@ Partial Public Class Form3
                                         Dim theImage As Image = Image.FromFile(Application.StartupPath & ZhongIMGArr(CNameArr(1)))
                                         Dim theBitmap As Bitmap = New Bitmap(theImage)
                                         theImage.Dispose()
-                                        cc.Image = theBitmap
+                                        SetBoxImage(cc, theBitmap)
                                     Catch ex As Exception
                                         Try
-                                            cc.Image = Image.FromFile(Application.StartupPath & "/images/sys/error.png")
+                                            SetBoxImage(cc, LoadImageCopy(Application.StartupPath & "/images/sys/error.png"))
                                         Catch ex2 As Exception
                                         End Try
                                     End Try
@@ -176,6 +176,16 @@ Partial Public Class Form3
             End If
         Next
         LenC = VZ
+    End Function
+    Private Sub SetBoxImage(ByVal box As PictureBox, ByVal img As Image)
+        Dim old As Image = box.Image
+        box.Image = img
+        If old IsNot Nothing AndAlso old IsNot img Then old.Dispose()
+    End Sub
+    Private Function LoadImageCopy(ByVal path As String) As Image
+        Using src As Image = Image.FromFile(path)
+            Return New Bitmap(src)
+        End Using
     End Function
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
@@ -308,6 +318,7 @@ Partial Public Class Form3
         Dim cnn As OleDbConnection = New OleDbConnection
         cnn.ConnectionString = DB_CnStr()
         cnn.Open()
+        Try
         Dim Sql As String
         Dim ms As OleDbCommand = New OleDbCommand
         ' A column name cannot be bound as an OLE DB parameter, so Q must be an existing column
@@ -318,7 +329,9 @@ Partial Public Class Form3
         ' stored as an empty string.
         ms.Parameters.AddWithValue("?", If(QZhi, ""))
         ms.ExecuteNonQuery()
+        Finally
         cnn.Close()
+        End Try
         cnn = Nothing
 
     End Sub
