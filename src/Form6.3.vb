@@ -25,6 +25,7 @@ Partial Public Class Form6
         Dim objCN As New OleDbConnection
         objCN.ConnectionString = DB_CnStr()
         objCN.Open()
+        Try
         Dim objCMD As New OleDbCommand
         Dim strValues As String = ""
         ProgressBar1.Value = 0
@@ -238,7 +239,9 @@ Partial Public Class Form6
         Form2.T165Sub(zdStr)
 
         Me.T165Sub(zdStr)
-        objCN.Close()
+        Finally
+            objCN.Close()
+        End Try
         objCN = Nothing
         Call XuHao()
         Call BanTu()
