@@ -167,6 +167,7 @@ Partial Public Class Form6
         Dim con As New OleDbConnection
         con.ConnectionString = DB_CnStr()
         con.Open()
+        Try
         Dim cmd As OleDbCommand
         Dim StrSql As String = "delete * from mingdan"
         cmd = New OleDbCommand(StrSql, con)
@@ -195,6 +196,10 @@ Partial Public Class Form6
                 cmd.ExecuteNonQuery()
             Next
         End If
+        Catch ex As Exception
+            con.Close()
+            Throw
+        End Try
         ' These four strings are read position by position. MaxLenJiang holds the lengths of the
         ' MaxLenJiangStr entries ("aaaa" is 4, "aa" is 2), and MaxLenJiangTit holds the matching
         ' column titles.
@@ -238,6 +243,7 @@ Partial Public Class Form6
         Dim con As New OleDbConnection
         con.ConnectionString = DB_CnStr()
         con.Open()
+        Try
         Dim cmd As OleDbCommand
         Dim StrSql As String = "delete * from mingdan"
         cmd = New OleDbCommand(StrSql, con)
@@ -259,6 +265,10 @@ Partial Public Class Form6
                 cmd.ExecuteNonQuery()
             Next
         End If
+        Catch ex As Exception
+            con.Close()
+            Throw
+        End Try
         If xhBool = True Then
             zdStr = "q0,q1,"
             MaxLenJiang = "4,2"
@@ -415,7 +425,7 @@ Partial Public Class Form6
         Dim CS As String = TPage.Text
         If IsDBNull(CS) Then
             CS = "1"
-        ElseIf Not IsNumeric(CS) Then
+        ElseIf Not Form2.IsIntegerText(CS) Then
             ' Non-numeric input is replaced with page 1.
             CS = "1"
         Else
