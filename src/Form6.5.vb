@@ -137,6 +137,10 @@ Partial Public Class Form6
                 objcn = Nothing
 
             Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            Finally
+                If objcn IsNot Nothing Then objcn.Close()
 
             End Try
             XuHao()
@@ -144,6 +148,7 @@ Partial Public Class Form6
             MsgBox("恭喜，共成功导入" & UBound(ChouJiangHaoMaArr) + 1 & "条数据")
             Panel1.Visible = False
         Else
+            objcn.Close()
             MsgBox("请正确输入抽奖号码" & vbCrLf & vbCrLf & LianXi)
         End If
     End Sub
