@@ -20,6 +20,7 @@ Public Class Form7
         Dim myCn As New OleDbConnection
         myCn.ConnectionString = DB_CnStr()
         myCn.Open()
+        Try
         myCmd = New OleDbCommand
         Dim S As String
         ' The title label decides the column: "登录设置" writes q154, anything else writes q18. Only
@@ -33,7 +34,9 @@ Public Class Form7
         myCmd = New OleDbCommand(S, myCn)
         myCmd.ExecuteNonQuery()
         MsgBox("恭喜您，修改密码成功。")
+        Finally
         myCn.Close()
+        End Try
         myCn = Nothing
         Me.Close()
  
@@ -44,20 +47,23 @@ Public Class Form7
     ''' </summary>
     Function mima(ByVal mKey As String)
         Dim myCmd As OleDbCommand
+        Dim dr As OleDbDataReader = Nothing
         Dim myCn As New OleDbConnection
         myCn.ConnectionString = DB_CnStr()
         myCn.Open()
+        Try
         myCmd = New OleDbCommand("select * from qnbase where Q18=?", myCn)
         myCmd.Parameters.AddWithValue("?", If(mKey, ""))
-        Dim dr As OleDbDataReader
         dr = myCmd.ExecuteReader
         If dr.Read = True Then
             mKey = 0
         Else
             mKey = 1
         End If
-        dr.Close()
+        Finally
+        If dr IsNot Nothing Then dr.Close()
         myCn.Close()
+        End Try
         myCn = Nothing
         Return mKey
     End Function
