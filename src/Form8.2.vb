@@ -26,11 +26,13 @@ Partial Public Class Form8
 
         acn.Open()
 
+        Dim A As OleDbDataReader = Nothing
+        Try
         ' Only the first row with Q0=1 is used. If no row matches, every setting is skipped, but
         ' the draw-period check below still runs.
         acmd = New OleDbCommand("select * from qnbase where Q0=1", acn)
 
-        Dim A As OleDbDataReader = acmd.ExecuteReader()
+        A = acmd.ExecuteReader()
 
         If A.Read Then
 
@@ -301,7 +303,7 @@ Partial Public Class Form8
 
                     Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
                     Me.Left = Screen.AllScreens(ii).Bounds.Left + (Screen.AllScreens(ii).Bounds.Width - Me.Width) / 2
-                    Me.Top = (Screen.AllScreens(ii).Bounds.Height - Me.Height) / 2
+                    Me.Top = Screen.AllScreens(ii).Bounds.Top + (Screen.AllScreens(ii).Bounds.Height - Me.Height) / 2
 
                     Me.WindowState = FormWindowState.Normal
 
@@ -331,7 +333,7 @@ Partial Public Class Form8
                     Me.MinimizeBox = True
                     Me.MaximizeBox = False
                     Me.ControlBox = True
-                    Me.Text = A("Q45")
+                    Me.Text = A("Q45").ToString
 
 
                     If IsDBNull(A("Q47")) = True Then
@@ -690,6 +692,7 @@ Partial Public Class Form8
 
                     MsgBox("抽奖期数有误，请重新查询")
                     Me.Close()
+                    Exit Sub
                 Else
                     ChouJiangQiShu = Form1.LChouJiangQiShu.Text
                 End If
@@ -1141,9 +1144,11 @@ Partial Public Class Form8
             LPaoMaDeng.Left = (Panel2.Width - LPaoMaDeng.Width) / 2
 
         End If
+        Finally
         ' The reader is closed before its connection.
-        A.Close()
+        If A IsNot Nothing Then A.Close()
         acn.Close()
+        End Try
         acn = Nothing
 
 
