@@ -4,6 +4,9 @@ Partial Public Class Form8
     Public Sub JiangXiang()
         Dim AllCountInt As Integer = 0 '获取抽奖的个数
         ' Cleared and reset here because the rebuild below calls this again.
+        For i As Integer = Panel2.Controls.Count - 1 To 0 Step -1
+            Panel2.Controls(i).Dispose()
+        Next
         Panel2.Controls.Clear()
         HangIdInt = 0 '创建标签名称的累加值
         HangIdInt_c = 0 '创建C行中获奖的递增数
@@ -72,7 +75,7 @@ Partial Public Class Form8
             labi.AutoSize = True
             labi.ContextMenuStrip = ContextMenuStrip1
             ' Starts at the panel's bottom edge, below the visible area.
-            labi.Location = New System.Drawing.Point(CInt((Panel2.Width - labt.Width) / 2), Panel2.Height)
+            labi.Location = New System.Drawing.Point(CInt((Panel2.Width - labi.Width) / 2), Panel2.Height)
             labi.TextAlign = ContentAlignment.TopCenter
             labi.BackColor = Color.Transparent
             Panel2.Controls.Add(labi)
@@ -86,10 +89,12 @@ Partial Public Class Form8
         odc_命令组.Close()
         odc_命令组 = Nothing
         ' When no tier row is found, the filter switches to entry MaxYiChouWanJiangInt and the
-        ' list is rebuilt; the timer starts only once some tier is shown.
+        ' list is rebuilt unless already on that entry; the timer starts only once some tier is shown.
         If AllCountInt = 0 Then
-            YiChouWanJiang = MaxYiChouWanJiangInt
-            JiangXiang()
+            If YiChouWanJiang <> MaxYiChouWanJiangInt Then
+                YiChouWanJiang = MaxYiChouWanJiangInt
+                JiangXiang()
+            End If
         Else
             Timer1.Enabled = True
         End If
