@@ -33,6 +33,7 @@ Partial Public Class Form8
 
         Dim JXI As Integer = 0
 
+        Try
         While m_Read.Read()
 
             '****************
@@ -209,9 +210,11 @@ Partial Public Class Form8
 
         End While
 
+        Finally
         m_Read.Close()
         conn.Close()
         conn = Nothing
+        End Try
 
     End Sub
 
@@ -234,7 +237,7 @@ Partial Public Class Form8
 
         If m_Read.Read() Then
 
-            If m_Read(0) = "0" Then
+            If Not IsDBNull(m_Read(0)) AndAlso m_Read(0) = "0" Then
                 XianShiImgTit = 0
             Else
                 XianShiImgTit = 1
@@ -603,13 +606,14 @@ Partial Public Class Form8
                     ReturnInfo = ""
                     mciSendStringA(AbortInfo, ReturnInfo, 0, 0)
 
-                    AbortInfo = "open " & MusicFile & " alias music"
+                    AbortInfo = "open """ & MusicFile & """ alias music"
                     ReturnInfo = ""
                     mciSendStringA(AbortInfo, ReturnInfo, 0, 0)
 
                     AbortInfo = "play music"
                     ReturnInfo = ""
                     mciReturnValue = mciSendStringA(AbortInfo, ReturnInfo, 0, 0) = 0
+                    Return mciReturnValue
 
                 End If
             End If
@@ -638,7 +642,7 @@ Partial Public Class Form8
                     ReturnInfo = ""
                     mciSendStringA(AbortInfo, ReturnInfo, 0, 0)
 
-                    AbortInfo = "open " & MusicFile & " alias music"
+                    AbortInfo = "open """ & MusicFile & """ alias music"
                     ReturnInfo = ""
                     mciSendStringA(AbortInfo, ReturnInfo, 0, 0)
 
