@@ -11,11 +11,11 @@ Partial Public Class Form8
             MRight.Left = e.X
             ' Clamping keeps the coordinate label fully inside the form near the right and bottom
             ' edges.
-            If MRight.Top >= Me.Height - MRight.Height Then
-                MRight.Top = Me.Height - MRight.Height
+            If MRight.Top >= Me.ClientSize.Height - MRight.Height Then
+                MRight.Top = Me.ClientSize.Height - MRight.Height
             End If
-            If MRight.Left >= Me.Width - MRight.Width Then
-                MRight.Left = Me.Width - MRight.Width
+            If MRight.Left >= Me.ClientSize.Width - MRight.Width Then
+                MRight.Left = Me.ClientSize.Width - MRight.Width
             End If
         Else
             ' Any click other than a right click hides the coordinate label.
@@ -75,6 +75,7 @@ Partial Public Class Form8
 
         cnn = New OleDbConnection
         cnn.ConnectionString = DB_CnStr()
+        Try
         cnn.Open()
         cmd = New OleDbCommand
         Dim sqlstr As String
@@ -88,7 +89,11 @@ Partial Public Class Form8
         cmd.Parameters.AddWithValue("@TopIntVal", If(TopIntVal, ""))
         cmd.Parameters.AddWithValue("@LeftIntVal", If(LeftIntVal, ""))
         cmd.ExecuteNonQuery()
-        cnn.Close()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
 
@@ -331,6 +336,7 @@ Partial Public Class Form8
             Dim Str As String = FontFun(FontDialog1.Font, FontDialog1.Color)
             EditQNBase(Qid, Str)
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
 
@@ -356,6 +362,7 @@ Partial Public Class Form8
             EditQNBase("Q166", StrCustomColors)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         End Try
 
@@ -406,6 +413,7 @@ Partial Public Class Form8
         Dim cmd As OleDbCommand
         cnn = New OleDbConnection
         cnn.ConnectionString = DB_CnStr()
+        Try
         cnn.Open()
         ' The value is placed inside a quoted SQL literal, so apostrophes are doubled.
         QZhi = Replace(QZhi, "'", "''")
@@ -414,7 +422,9 @@ Partial Public Class Form8
         sqlstr = "update qnbase set [" & Q & "]='" & QZhi & "' where [q0]=1"
         cmd = New OleDbCommand(sqlstr, cnn)
         cmd.ExecuteNonQuery()
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
     Sub EditHide(ByVal Qid As String)
@@ -422,6 +432,7 @@ Partial Public Class Form8
         Dim cmd As OleDbCommand
         cnn = New OleDbConnection
         cnn.ConnectionString = DB_CnStr()
+        Try
         cnn.Open()
         cmd = New OleDbCommand
         Dim sqlstr As String
@@ -429,7 +440,9 @@ Partial Public Class Form8
         sqlstr = "update qnbase set [" & Qid & "]='1' where [q0]=1"
         cmd = New OleDbCommand(sqlstr, cnn)
         cmd.ExecuteNonQuery()
-        cnn.Close()
+        Finally
+            cnn.Close()
+        End Try
         cnn = Nothing
     End Sub
     ''' <summary>
@@ -464,12 +477,13 @@ Partial Public Class Form8
                             Dim Str As String = FontFun(FontDialog1.Font, FontDialog1.Color)
                             EditQNBase("Q103", Str)
                         Catch ex As Exception
-
+                            MsgBox(ex.Message)
+                            Exit Sub
                         End Try
                         IsTrue = False
                     End If
-                    ' If the dialog step failed, the labels get the 宋体 42pt bold default declared
-                    ' above and an unset colour.
+                    ' If the dialog step failed, the method has already returned and the other
+                    ' labels keep their font and colour.
                     objcon.Font = RFont
                     objcon.ForeColor = lColor
                 End If
@@ -512,7 +526,8 @@ Partial Public Class Form8
                             Next
                             EditQNBase("Q166", StrCustomColors)
                         Catch ex As Exception
-
+                            MsgBox(ex.Message)
+                            Exit Sub
                         End Try
                         IsTrue = False
                     End If
