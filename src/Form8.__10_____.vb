@@ -138,7 +138,8 @@ Partial Public Class Form8
         Dim con As New OleDbConnection
         con.ConnectionString = DB_CnStr()
         con.Open()
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
+        Try
         cmd = New OleDbCommand("select * from qnbase where Q0=1", con)
         reader = cmd.ExecuteReader
         ' If no row has Q0=1, the dialog keeps its current custom colours.
@@ -168,7 +169,10 @@ Partial Public Class Form8
             ' order: "255" is pure red, "16711680" pure blue.
             ColorDialog1.CustomColors = New Integer(15) {Val(myline1), Val(myline2), Val(mybackcolr), Val(myfontcolr), Val(myfont), Val(mystr0), Val(shanghuTW), Val(weizhifb), Val(shanghufb), Val(yyyslogo), Val(shixianshangchuan), Val(myfanhuiziliao), Val(myshuzu), Val(mycolor13), Val(mycolor14), Val(mycolor15)}
         End If
-        con.Close()
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            con.Close()
+        End Try
         con = Nothing
     End Sub
 End Class
