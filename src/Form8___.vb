@@ -36,6 +36,7 @@ Partial Public Class Form8
 
         dbCn.ConnectionString = DB_CnStr()
         dbCn.Open()
+        Try
 
         ' OLE DB binds ? placeholders by position, so the parameters must be added in this order;
         ' their names are ignored. Rows with Q12 = '1' are left out, and q0 fixes the display
@@ -679,8 +680,10 @@ Partial Public Class Form8
 
         End While
 
-        dbRd.Close()
-        dbCn.Close()
+        Finally
+            If dbRd IsNot Nothing Then dbRd.Close()
+            dbCn.Close()
+        End Try
         dbCn = Nothing
 
     End Sub
