@@ -126,7 +126,7 @@ Public Class Form9
         cmd = New OleDbCommand("select * from qnbase where Q0=" & 1, cn)
         Dim objReader As OleDb.OleDbDataReader
         objReader = cmd.ExecuteReader()
-        If objReader.Read Then
+        If objReader.Read AndAlso Not IsDBNull(objReader("q166")) AndAlso UBound(Split(objReader("q166"), ",")) >= 15 Then
             'Q166自定义颜色
             Dim tempArray() = Split(objReader("q166"), ",")
             Dim Q1661 As String = tempArray(0)
@@ -165,6 +165,7 @@ Public Class Form9
         cn.Open() '打开连接
         cmd = New OleDbCommand("select * from qnbase where Q0=" & 1, cn)
         Dim objReader As OleDb.OleDbDataReader
+        Try
         objReader = cmd.ExecuteReader()
         If objReader.Read Then
             Try
@@ -210,7 +211,7 @@ Public Class Form9
                     Me.MinimizeBox = True '可以最小化
                     Me.MaximizeBox = False '不能最大化
                     Me.ControlBox = True '窗体控制菜单
-                    Me.Text = objReader("Q20")
+                    Me.Text = objReader("Q20").ToString
                     If IsDBNull(objReader("Q42")) Then
                         Me.Width = "800"
                     Else
@@ -507,8 +508,10 @@ Public Class Form9
             End If
 
         End If
-        objReader.Close()
+        Finally
+        If objReader IsNot Nothing Then objReader.Close()
         cn.Close() '关闭连接、释放资源
+        End Try
         cn = Nothing
 
         ' Form3 is shown aligned to this window's top-left corner. An error there is swallowed so
@@ -551,7 +554,7 @@ Public Class Form9
             End If
         Catch e As System.Exception
         End Try
-        Return False
+        Return PlayMidiFile
 
     End Function
     Private Function PlayMidiFileLoop(ByVal MusicFile As String)
@@ -811,7 +814,7 @@ Public Class Form9
             Dim tempStrs As String = FontFun(FontDialog1.Font, FontDialog1.Color)
             EditQNBase(Qid, tempStrs) '保存到数据库
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -835,7 +838,7 @@ Public Class Form9
             EditQNBase("Q166", Q166Str)
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     '字体处理
