@@ -53,7 +53,7 @@ Partial Public Class Form3
                     End If
                     ' Entrant fields are split on "÷≡√", and field index n goes to column n. With
                     ' numbering on, column 0 shows the serial number instead of field 0.
-                    Dim linshiarr() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    Dim linshiarr() As String = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     If ST172 = 0 Then
                         lshJXLeftN = 0
                         ' Headers are created only for slots in the top row, so each column group
@@ -179,7 +179,7 @@ Partial Public Class Form3
                     If xhBool = True Then
                         LinShiXiangHao = LinShiXiangHao + 1
                     End If
-                    Dim linshiarr() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                    Dim linshiarr() As String = Split(ChouJiangMingDanArr(Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))), "÷≡√")
                     If ST172 = 0 Then
                         lshJXLeftN = 0
                         ' In column-first order LTops returns to 0 at the top of every column, so
@@ -307,16 +307,14 @@ Partial Public Class Form3
             End If
 
             For HangLoop = 0 To MeiPingXianShi - 1
-                Dim linshiarr() As String = Split(ChouJiangMingDanArr(Int(Rnd() * UBound(ChouJiangMingDanArr))), "÷≡√")
+                Dim IMGID As Integer = Int(Rnd() * (UBound(ChouJiangMingDanArr) + 1))
+                Dim linshiarr() As String = Split(ChouJiangMingDanArr(IMGID), "÷≡√")
                 Dim JXLable As New Label '创建新控件
                 Dim JXImg As New PictureBox
                 JXLable.Name = "JX_" & HangLoop & "_0" ' 用循环变量给新建控件定义名称
                 JXImg.Name = "JXIMG_" & HangLoop & "_0" ' 用循环变量给新建控件定义名称
                 JXLable.ForeColor = JXTxtColor
                 JXLable.Font = JXTxtFont
-                Dim IMGID As Integer
-                ' This index is drawn separately from the one used for the caption text.
-                IMGID = Int(Rnd() * UBound(ChouJiangMingDanArr))
                 Dim LinSHJXLabelHeight As Integer
                 If xhBool = True Then
                     ' With numbering on, field 0 is the serial slot, so the caption uses field 1
