@@ -272,7 +272,8 @@ Public Class DrawTests
         For Each cover In {False, True}
             UI.Reset()
             Names(3)
-            Db.Exec("update qnbase set q22='0', q105=?", If(cover, "0", "1"))
+            ' Windowed (q13), with the shipped database's empty title.
+            Db.Exec("update qnbase set q22='0', q13='1', q105=?", If(cover, "0", "1"))
             UI.Run(Sub()
                        UI.Forms.Form1.Show()
                        Assert.False(IsOpen("Form3") OrElse IsOpen("Form9"))
@@ -368,10 +369,7 @@ Public Class DrawTests
     Private Shared Sub PickColour(ByVal text As Control, ByVal item As ToolStripMenuItem, ByVal saved As Func(Of String))
         Dim font = text.Font
         RightClick(text)
-        OnDialog(Sub(d)
-                     Click(d.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Where(Function(c) c.GetType().Name = "SmallColorControl").OrderBy(Function(c) c.Top).ThenBy(Function(c) c.Left).First())
-                     d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
-                 End Sub)
+        PickFirstColour()
         item.PerformClick()
         item.Owner.Hide()
         Assert.Equal(Color.FromArgb(255, 128, 128).ToArgb(), text.ForeColor.ToArgb())

@@ -28,6 +28,8 @@ Public Class ResultsTests
         Win("李四", mode)
         Win("王五", mode, "2024-04-01 09:00:00")
         Win("赵六", mode, q12:="1")
+        ' Windowed (q46), with the shipped database's empty title.
+        Db.Exec("update qnbase set q46='1'")
         UI.Run(Sub()
                    Dim f8 = OpenForm8(QiShu, mode)
                    Assert.True(f8.Visible)

@@ -170,6 +170,7 @@ Public Class SettingsTests
         End Using
         Dim copied = IO.Path.Combine(Application.StartupPath, "images/bg.png")
         IO.File.Delete(copied)
+        Db.Exec("update qnbase set q166=''")
         UI.Run(Sub()
                    Dim f = OpenSettings()
                    Click(f.T13)
@@ -181,6 +182,11 @@ Public Class SettingsTests
                             End Sub)
                    f.T21.PerformClick()
                    Assert.Equal(28.0F, f.T21.Font.Size)
+                   PickFirstColour()
+                   Click(f.T83c)
+                   Assert.Equal(16, CStr(Db.Scalar("select q166 from qnbase")).Split(","c).Count(Function(c) IsNumeric(c)))
+                   f.T33.Text = "99999999999"
+                   Assert.Equal("", f.T33.Text)
                    PickFile(png)
                    f.Button1.PerformClick()
                    IO.Directory.Delete(pngDir, True)
@@ -195,6 +201,7 @@ Public Class SettingsTests
                    Assert.Equal(250, d3.Timer1.Interval)
                    Assert.Equal("公司年会", d3.L20.Text)
                    Assert.Equal(28.0F, d3.L20.Font.Size)
+                   Assert.Equal(Color.FromArgb(255, 128, 128).ToArgb(), d3.LZhuangTai.ForeColor.ToArgb())
                    Assert.Equal(New Size(800, 400), d3.BackgroundImage.Size)
                    Assert.Equal("图片抽奖", Field(d3, "WenOrImgStr"))
                End Sub)

@@ -122,6 +122,14 @@ Public Module UI
         t.Start()
     End Sub
 
+    ''' <summary>The next colour dialog answered with its first base colour, (255,128,128), and OK.</summary>
+    Public Sub PickFirstColour()
+        OnDialog(Sub(d)
+                     Click(d.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Where(Function(c) c.GetType().Name = "SmallColorControl").OrderBy(Function(c) c.Top).ThenBy(Function(c) c.Left).First())
+                     d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                 End Sub)
+    End Sub
+
     ''' <summary>
     ''' Answers the next file or folder dialog with what the dialog was given beforehand (FileName,
     ''' SelectedPath), pressing its Open / OK button as a user would.
