@@ -1,4 +1,4 @@
-''' <summary>Issue 9: the results window Form8, the cover page Form9 and 查看中奖数据 (Form5).</summary>
+''' <summary>The results window Form8, the cover page Form9 and 查看中奖数据 (Form5).</summary>
 Public Class ResultsTests
     Private Const QiShu As String = "2024-05-01 10:00:00"
 
