@@ -873,14 +873,13 @@ Partial Public Class Form2
             Dim NewWidth, NewHeight As Integer
             Dim NewPic As Bitmap
             If MaxPic.Height > MaxPic.Width Then
-                ' This uses the same scheme as GetMinPic1 with 2560 as the divisor, so proportions
-                ' hold only while Int_SmallSize is 2560. With 2560, a picture 3000 wide and 6000
+                ' This uses the same scheme as GetMinPic1. With 2560, a picture 3000 wide and 6000
                 ' high becomes 1280 by 2560.
-                NewWidth = MaxPic.Width / (MaxPic.Height / 2560)
+                NewWidth = MaxPic.Width / (MaxPic.Height / Int_SmallSize)
                 NewHeight = Int_SmallSize
             Else
                 NewWidth = Int_SmallSize
-                NewHeight = MaxPic.Height / (MaxPic.Width / 2560)
+                NewHeight = MaxPic.Height / (MaxPic.Width / Int_SmallSize)
             End If
             NewPic = New Bitmap(MaxPic, New Size(NewWidth, NewHeight))
             Return NewPic
@@ -896,14 +895,14 @@ Partial Public Class Form2
             Dim NewWidth, NewHeight As Integer
             Dim NewPic As Bitmap
             If MaxPic.Height > MaxPic.Width Then
-                ' The short side is divided by the long side over 500, while the long side is set
-                ' to Int_SmallSize1. The aspect ratio therefore holds only while Int_SmallSize1 is
-                ' 500. With 500, a picture 1000 wide and 2000 high becomes 250 by 500.
-                NewWidth = MaxPic.Width / (MaxPic.Height / 500)
+                ' The short side is divided by the long side over Int_SmallSize1, while the long side
+                ' is set to Int_SmallSize1. With 500, a picture 1000 wide and 2000 high becomes 250
+                ' by 500.
+                NewWidth = MaxPic.Width / (MaxPic.Height / Int_SmallSize1)
                 NewHeight = Int_SmallSize1
             Else
                 NewWidth = Int_SmallSize1
-                NewHeight = MaxPic.Height / (MaxPic.Width / 500)
+                NewHeight = MaxPic.Height / (MaxPic.Width / Int_SmallSize1)
             End If
             NewPic = New Bitmap(MaxPic, New Size(NewWidth, NewHeight))
             Return NewPic
