@@ -430,7 +430,7 @@ Partial Public Class Form3
     Private Sub Timer5_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer5.Tick
         ChouJiangBaoHuBool = False
         PlayMidiFile(MusicZhong)
-        test11()
+        EndRound()
         Timer5.Enabled = False
         Try
             If PrintInt > 0 Then

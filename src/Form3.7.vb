@@ -7,7 +7,7 @@ Imports System.Management
 Partial Public Class Form3
     Inherits System.Windows.Forms.Form
 
-    Public Sub test11()
+    Public Sub EndRound()
         Timer5.Enabled = False
         ChouJiangBaoHuBool = False
         Dim LinShiSt As String '临时变量
