@@ -326,9 +326,7 @@ Partial Public Class Form3
         reader2 = sqlcm.ExecuteReader
 
         ' Checkboxes from an earlier call are removed before the new list is built.
-        For i As Integer = Panel15.Controls.Count - 1 To 0 Step -1
-            Panel15.Controls(i).Dispose()
-        Next
+        IsJXTextDispose(Panel15.Controls)
         Panel15.Controls.Clear()
 
         Do While reader2.Read
