@@ -45,6 +45,7 @@ Partial Public Class Form6
         Dim imax As Integer
 
         Dim NowMaxStr As String = ""
+        Dim Nv As Integer = 0               '已导入图片数
         ' When xhBool is set, index 0 belongs to the q0 column, so the entry column's longest text
         ' sits at index 1.
         If xhBool = True Then
@@ -150,6 +151,7 @@ Partial Public Class Form6
                             Dim Q1Str As String = "insert into mingdan(Q1,Q2,Q3,Q4,Q5,Q6,Q7,Q8,Q9,Q10) values('" & Str2 & "','" & Str1 & "','','',0,'',0,'',0,'" & Format(Now, "yyyy-MM-dd HH:mm:ss") & "')"
                             cmd = New OleDb.OleDbCommand(Q1Str, cnn)
                             cmd.ExecuteNonQuery()
+                            Nv += 1
 
                             If LenCLong(Str2) > LenCLong(NowMaxStr) Then
                                 NowMaxStr = Str2
@@ -164,7 +166,7 @@ Partial Public Class Form6
                         icount += 1
                     End If
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             Next SubFile
         Next subdir
@@ -211,7 +213,7 @@ Partial Public Class Form6
         cnn = Nothing
         XuHao()
         BanTu()
-        MsgBox("恭喜，共成功导入" & imax & "张图片")
+        MsgBox("恭喜，共成功导入" & Nv & "张图片")
         Panel1.Visible = False
         Button1.Enabled = True
     End Sub
@@ -317,6 +319,7 @@ Partial Public Class Form6
         ' that reason.
         If HM7.Text <> "" Then
             Dim str As String
+            Dim DaoRuOk As Boolean = False
             Try
                 Dim Nk As Integer = 0
                 Dim Nv As Integer = 0
@@ -403,13 +406,14 @@ Partial Public Class Form6
 
                 cnn.Close()
                 cnn = Nothing
+                DaoRuOk = True
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
 
             XuHao()
             BanTu()
-            MsgBox("恭喜，共成功导入" & UBound(ChouJiangHaoMaArr) + 1 & "条数据")
+            If DaoRuOk Then MsgBox("恭喜，共成功导入" & UBound(ChouJiangHaoMaArr) + 1 & "条数据")
             Panel1.Visible = False
         Else
             MsgBox("请正确选择抽奖号码文件" & vbCrLf & vbCrLf & LianXi)
@@ -471,17 +475,15 @@ Partial Public Class Form6
         cnn = Nothing
 
         ' The column list is reset to q1 alone. With xhBool set, q0 is added in front, with
-        ' placeholder text "aaaa" and length 4 for its slot.
+        ' placeholder text "aaaa" and length 4 for its slot in what is saved.
         zdStr = "q1,"
         If xhBool = True Then
             zdStr = "q0," & zdStr
-            MaxLenJiang = "4," & MaxLenJiang
-            MaxLenJiangStr = "aaaa," & MaxLenJiangStr
         End If
 
         EditQNBase("Q167", zdStr)
-        EditQNBase("Q139", MaxLenJiang)
-        EditQNBase("Q140", MaxLenJiangStr)
+        EditQNBase("Q139", IIf(xhBool, "4,", "") & MaxLenJiang)
+        EditQNBase("Q140", IIf(xhBool, "aaaa,", "") & MaxLenJiangStr)
         Form2.T165Sub(zdStr)
         T165Sub(zdStr)
     End Sub

@@ -70,6 +70,11 @@ Public Class NameListTests
                    Assert.Equal("恭喜，共成功导入2条数据", UI.Messages.Last())
                    Assert.Equal(5, f.DataGridView2.RowCount)
                    Assert.False(f.Panel1.Visible)
+                   ' A folder dropped by mistake can't be read: its error is shown, not a count.
+                   Raise(f, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {IO.Path.GetDirectoryName(a)}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                   Assert.DoesNotContain("恭喜", UI.Messages.Last())
+                   Assert.Equal(5, Names().Length)
+                   Assert.False(f.Panel1.Visible)
                End Sub)
     End Sub
 
@@ -105,6 +110,7 @@ Public Class NameListTests
         End Using
         IO.File.WriteAllText(IO.Path.Combine(src, "bad.jpg"), "not a picture")
         IO.File.WriteAllText(IO.Path.Combine(src, "notes.txt"), "skip")
+        IO.File.WriteAllText(IO.Path.Combine(src, "png"), "no name to cut")
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    f.TabControl1.SelectedIndex = 3
@@ -112,7 +118,8 @@ Public Class NameListTests
                    AcceptNextDialog()
                    Click(f.B3)
                    Assert.Equal("恭喜，共成功导入3张图片", UI.Messages.Last())
-                   Assert.Equal(2, UI.Messages.Count)
+                   ' bad.jpg and png can't be read; png has no name to store, so it isn't counted.
+                   Assert.Equal(4, UI.Messages.Count)
                    Dim rows = Db.Rows("select q1, q2 from mingdan order by q1")
                    Assert.Equal({"1", "2", "bad"}, rows.Select(Function(r) CStr(r(0))))
                    Assert.Equal({"/shuju/tu/1.png", "/shuju/tu/sub/2.jpg", "/shuju/tu/bad.jpg"}, rows.Select(Function(r) CStr(r(1))))
@@ -135,6 +142,7 @@ Public Class NameListTests
     <Fact>
     Public Sub GeneratesNumbersLeavingOutADigit()
         UI.Reset()
+        Db.Exec("update qnbase set q176='0'")
         UI.Run(Sub()
                    Dim f = OpenForm6()
                    f.HM1.Value = 8
@@ -144,7 +152,8 @@ Public Class NameListTests
                    Assert.Equal({"008", "009", "010", "011", "012"}, Names())
                    Assert.Equal({"恭喜，共成功导入5条数据"}, UI.Messages)
                    Assert.Equal(5, f.DataGridView2.RowCount)
-                   Assert.Equal({"q1,", "3", "008"}, Db.Rows("select q167, q139, q140 from qnbase").Single())
+                   ' With the q0 column shown, its slot "aaaa" is saved once in front of the longest number.
+                   Assert.Equal({"q0,q1,", "4,3", "aaaa,008"}, Db.Rows("select q167, q139, q140 from qnbase").Single())
                    f.HM4.Checked = True
                    f.HM5.Value = 1
                    Click(f.Button3)
